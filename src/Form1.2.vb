@@ -144,6 +144,45 @@ Partial Public Class Form1
         End If
     End Sub
 
+    ''' <summary>
+    ''' True when the word is a line of wordslist.txt.
+    ''' </summary>
+    Private Function FindDic(ByVal word As String) As Boolean
+        Return wordslist.Contains(word)
+    End Function
+
+    ''' <summary>
+    ''' Gives a marker box the colour of DrawPB's colour code for the text it holds now.
+    ''' </summary>
+    Private Sub Tb_Leave(ByVal sender As Object, ByVal e As EventArgs)
+        Dim t As String = sender.Text
+        If t = "" Then
+            sender.BackColor = Color.FromArgb(240, 240, 240)
+        ElseIf FindDic(t) Then
+            sender.BackColor = Color.FromArgb(179, 253, 221)
+        ElseIf t.StartsWith("|") Then
+            sender.BackColor = Color.FromArgb(255, 165, 0)
+        Else
+            sender.BackColor = Color.FromArgb(252, 229, 232)
+        End If
+    End Sub
+
+    Private Sub Tb_Focus(ByVal sender As Object, ByVal e As EventArgs)
+        SplitContainer2.Panel2.ScrollControlIntoView(sender)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the marker's word over its box or its bar; a bar's Tag is the Handle of its box.
+    ''' </summary>
+    Private Sub Tb_MouseOver(ByVal sender As Object, ByVal e As MouseEventArgs)
+        Dim t As String = If(TypeOf sender Is TextBox, sender, Control.FromHandle(sender.Tag)).Text
+        If ToolTip1.GetToolTip(sender) <> t Then ToolTip1.SetToolTip(sender, t)
+    End Sub
+
+    Private Sub Tb_MouseLeave(ByVal sender As Object, ByVal e As EventArgs)
+        ToolTip1.Hide(sender)
+    End Sub
+
     Private Sub DrawPPP(ByVal i As Integer, ByVal p As String, ByVal x As Integer, ByVal y As Integer, ByVal poly_N As Integer)
         '将图片上写文字的例程.
         Dim MyTextBox(i) As TextBox
@@ -198,6 +237,17 @@ Partial Public Class Form1
     Private Sub PPP_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs)
     End Sub
 
+
+    ''' <summary>
+    ''' Reopens the book folder, its parameters and the page that _LastOpened.ini names.
+    ''' </summary>
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles Me.Load
+        Load_MySettings(0)
+        If root = "" Then Exit Sub
+        OpenFile(root)
+        Load_MySettings(1)
+        Load_MySettings(2)
+    End Sub
 
     Private Sub 载入参数ToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 载入参数ToolStripMenuItem.Click
         Load_MySettings(1)

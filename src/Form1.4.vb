@@ -8,11 +8,6 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' 缩比 converts PictureBox coordinates to image pixels, and every crop multiplies by it.
-    ''' </summary>
-    Public nfile_noExt As String
-
-    ''' <summary>
     ''' Scales the bitmap by 放大率. For example, 0.5 on a 2000×3000 page gives 1000×1500.
     ''' </summary>
     Public Function ResizingBitmap(ByVal 放大率 As Single, ByVal 来源画板 As Bitmap) As Bitmap
@@ -217,6 +212,14 @@ Partial Public Class Form1
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The list gets the file's lines; a missing file leaves it empty.
+    ''' </summary>
+    Private Sub Readlines(ByVal path As String, ByVal list As List(Of String))
+        list.Clear()
+        If File.Exists(path) Then list.AddRange(File.ReadAllLines(path))
     End Sub
 
     Private Function OCR(ByVal pic As Bitmap) As String

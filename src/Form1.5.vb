@@ -259,6 +259,32 @@ Partial Public Class Form1
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Draws the words of the page's .pdic back at their places (the file holds source pixels),
+    ''' with each column line moved to the one its words were saved under.
+    ''' </summary>
+    Private Sub OpenTetIfExist(ByVal f As String)
+        Dim pdic As String = root & nfile_noExt & ".pdic"
+        txtFileExists1 = File.Exists(pdic)
+        If Not txtFileExists1 Then Exit Sub
+        DRAW_COORDS()
+        Dim lines As New List(Of String)
+        Readlines(pdic, lines)
+        For i As Integer = 0 To lines.Count - 1
+            Dim a() As String = lines(i).Split("#"c)
+            If a.Length < 3 Then Continue For
+            ' Ceiling undoes the Fix of Save_Pdic, so saving again gives the same numbers.
+            Dim x As Integer = Math.Ceiling(a(1) / 缩比 - 0.001)
+            Dim y As Integer = Math.Ceiling(a(2) / 缩比 - 0.001)
+            Dim c As Integer = 0
+            For j As Integer = 1 To LS - 1
+                If Math.Abs(LX(j) - x) < Math.Abs(LX(c) - x) Then c = j
+            Next
+            LX(c) = x
+            DrawPB(i, a(0), x, y, 栏宽_标, NumericUpDown12.Value)
+        Next
+    End Sub
+
     Private Sub 另存ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 另存ToolStripMenuItem.Click
         If CheckBox_illustration.CheckState = CheckState.Unchecked Then
             Save_Pdic()

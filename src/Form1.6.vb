@@ -68,6 +68,13 @@ Partial Public Class Form1
         RemoveDrawn(1, 0, LS - 1)
     End Sub
 
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        Save_Pdic_Auto()
+        Draw_Auto_Pages()
+        OCR_Auto_Pages()
+        Split_Auto_Pages()
+    End Sub
+
     Private Sub Save_Pdic_Auto()
         If CheckBox_Save.CheckState = CheckState.Checked Then
             ' Each automatic mode clears the others, so only one runs per timer tick.
