@@ -82,7 +82,7 @@ Partial Public Class Form1
         MyTextBox(i).Width = CInt(w * 0.335)
         MyTextBox(i).Text = p
         MyTextBox(i).BorderStyle = BorderStyle.None
-        MyTextBox(i).Name = "MyTextBox" & i.ToString
+        MyTextBox(i).Name = "MyTextBox" & i.ToString & "_" & y.ToString & "_" & x.ToString
         MyTextBox(i).BackColor = Color.FromArgb(240, 240, 240)
         MyTextBox(i).Font = New Font("Microsoft YaHei", 12, FontStyle.Regular)
         PictureBox1.Controls.Add(MyTextBox(i))

@@ -22,6 +22,7 @@ Partial Public Class Form1
         行高 = NumericUpDown8.Value + NumericUpDown9.Value
         向上 = (NumericUpDown8.Value + NumericUpDown9.Value) / NumericUpDown20.Value
         向右 = NumericUpDown10.Value
+        阈值 = NumericUpDown14.Value
         ' ReDim without Preserve zeroes every array on each call.
         ReDim LX(LS - 1), 左下x(LS - 1), 左下y(LS - 1), 斜率(LS - 1), 起始x(LS - 1), 中隔(LS - 1), 栏宽(LS - 1), 误差(LS - 1)
 

@@ -187,7 +187,7 @@ Partial Public Class Form1
             If r = "" Then
                 Dim folder As String = ""
                 If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    folder = FolderBrowserDialog1.SelectedPath & "\"
+                    folder = FolderBrowserDialog1.SelectedPath & IO.Path.DirectorySeparatorChar
                     ' SelectedPath for a drive root already ends in a backslash, so "C:\" plus "\"
                     ' is folded back to "C:\".
                     folder = folder.Replace("\\", "\")
@@ -343,9 +343,9 @@ Partial Public Class Form1
             End If
             Dim cloned As Bitmap = btmp_org.Clone(rect, _PixelFormat)
             If option_n = 0 Then
-                cloned.Save(root & "\QT\PSW\" & nfile_noExt & i & ".png", System.Drawing.Imaging.ImageFormat.Png)
+                cloned.Save(IO.Path.GetFullPath(root & "\QT\PSW\" & nfile_noExt & i & ".png"), System.Drawing.Imaging.ImageFormat.Png)
             ElseIf option_n = 1 Then
-                cloned.Save(root & "\QT\PWW\" & nfile_noExt & i & ".png", System.Drawing.Imaging.ImageFormat.Png)
+                cloned.Save(IO.Path.GetFullPath(root & "\QT\PWW\" & nfile_noExt & i & ".png"), System.Drawing.Imaging.ImageFormat.Png)
             End If
             cloned.Dispose()
             btmp_org.Dispose()
@@ -358,7 +358,7 @@ Partial Public Class Form1
         Split_OCR(0)
     End Sub
 
-    Private Sub 导入文本ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 导入文本ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 导入文本ToolStripMenuItem.Click
         LoadTextOcred()
     End Sub
 
@@ -387,7 +387,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub OCR_to_TB_Page()
+    Private Sub OCR_to_TB_Page() Handles OCR到当前页ToolStripMenuItem.Click
         Split_OCR(0)
         LoadTextOcred()
     End Sub

@@ -60,11 +60,11 @@ Partial Public Class Form1
             End If
         Next
     End Sub
-    Private Sub 清除画线ToolStripMenuItem_Click_1(sender As Object, e As EventArgs)
+    Private Sub 清除画线ToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles 清除画线ToolStripMenuItem.Click
         RemoveDrawn(0, 0, LS - 1)
     End Sub
 
-    Private Sub 清除文本ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 清除文本ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 清除文本ToolStripMenuItem.Click
         RemoveDrawn(1, 0, LS - 1)
     End Sub
 
@@ -163,12 +163,12 @@ Partial Public Class Form1
     Form2.Show()
   End Sub
 
-  Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs)
+  Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
     ' Language data is looked up in a tessdata folder relative to the current directory. The
     ' selected item must match a trained-data name there.
     OCR_engine = New TesseractEngine("./tessdata", ComboBox1.SelectedItem.ToString(), EngineMode.TesseractOnly)
   End Sub
-  Private Sub CheckBox_CheckStateChanged(sender As Object, e As EventArgs) Handles NumericUpDown16.ValueChanged, CheckBox_Save.CheckStateChanged, CheckBox_AutoDraw.CheckStateChanged
+  Private Sub CheckBox_CheckStateChanged(sender As Object, e As EventArgs) Handles NumericUpDown16.ValueChanged, CheckBox_Save.CheckStateChanged, CheckBox_AutoDraw.CheckStateChanged, CheckBox_AutoOCR.CheckStateChanged, CheckBox_Auto_Split.CheckStateChanged
         If CheckBox_Save.CheckState = CheckState.Checked Or CheckBox_AutoDraw.CheckState = CheckState.Checked Or CheckBox_AutoOCR.CheckState = CheckState.Checked Or CheckBox_Auto_Split.CheckState = CheckState.Checked Then
             Timer1.Enabled = True
             ' The value is in seconds. Example: 3 gives 3000 ms. Timer.Interval rejects anything
@@ -191,7 +191,7 @@ Partial Public Class Form1
     End Sub
 
 
-  Private Sub Button1_Click(sender As Object, e As EventArgs)
+  Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
     If TextBox1.Text <> String.Empty Then
       ' FindString matches by prefix and ignores case. The first page starting with the text is
       ' chosen.
@@ -206,7 +206,7 @@ Partial Public Class Form1
       MessageBox.Show("请输入正确的页面文件名!")
     End If
   End Sub
-    Private Sub Button2_Click(sender As Object, e As EventArgs)
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim LeiXin_split As Integer
         ' TextBox1 doubles as a command word: "START", "TOP" and "RIGHT" pick the branches below,
         ' and anything else imports words.

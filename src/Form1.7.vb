@@ -427,14 +427,14 @@ Partial Public Class Form1
         format = newbitmap.PixelFormat
         Dim cloneBitmap As System.Drawing.Bitmap
         cloneBitmap = newbitmap.Clone(new_rect, format)
-        cloneBitmap.Save(root & "\QT\PWW\" & Path.GetFileNameWithoutExtension(root & picname) + i + ".png", System.Drawing.Imaging.ImageFormat.Png)
+        cloneBitmap.Save(Path.GetFullPath(root & "\QT\PWW\" & Path.GetFileNameWithoutExtension(root & picname) + i + ".png"), System.Drawing.Imaging.ImageFormat.Png)
         cloneBitmap.Dispose()
         newbitmap.Dispose()
 
 
     End Sub
 
-    Public Sub 重载校对ToolStripMenuItem_Click()
+    Public Sub 重载校对ToolStripMenuItem_Click() Handles 重载校对ToolStripMenuItem.Click
         Form2.Close()
 
         Dim p2 = root & "wordslist.txt"

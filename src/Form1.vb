@@ -69,7 +69,7 @@ Partial Public Class Form1
     ''' "./tessdata" path is resolved against the current working directory, which need not be the
     ''' executable's folder.
     ''' </summary>
-    Public OCR_engine = New TesseractEngine("./tessdata", "eng", EngineMode.Default)
+    Public OCR_engine As TesseractEngine = New TesseractEngine("./tessdata", "eng", EngineMode.Default)
     Public line_Replace As New List(Of String)
     Dim xx, yy As Integer
 
