@@ -202,7 +202,7 @@ Partial Public Class Form1
             Dim di As New IO.DirectoryInfo(root)
 
             ListBox3.Items.Clear()
-            For Each fi As IO.FileInfo In di.GetFiles().Where(Function(f)
+            For Each fi As IO.FileInfo In di.GetFiles().OrderBy(Function(f) f.Name).Where(Function(f)
                                                                   ' The extension match is case-sensitive, so ".JPG"
                                                                   ' or ".jpeg" files are not listed.
                                                                   Return f.Extension = ".bmp" OrElse f.Extension = ".jpg" OrElse f.Extension = ".png"

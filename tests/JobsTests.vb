@@ -1,0 +1,270 @@
+Imports Picture_Capture_Ralvirel
+
+''' <summary>One short test a job of JOBS.md, through Form1 as the program joins it.</summary>
+Public Class JobsTests
+
+    Private ReadOnly LastOpened As String = Path.Combine(ProgramDir, "_LastOpened.ini")
+    Private ReadOnly ReplaceRules As String = Path.Combine(ProgramDir, "_Replace.txt")
+
+    Public Sub New()
+        File.Delete(LastOpened)
+        File.Delete(ReplaceRules)
+    End Sub
+
+    ''' <summary>Opens a book, sets the parameters and marks the page with 智能画线.</summary>
+    Private Sub Marked(f As Form1, root As String, Optional page As Integer = 0)
+        Setup(f)
+        OpenBook(f, root, page)
+        f.智能画线ToolStripMenuItem.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub J01_Start_reopens_the_last_book_its_parameters_and_page()
+        Run(Sub(f)
+                Assert.Equal(0, f.ListBox3.Items.Count)
+                Assert.Empty(Messages)
+            End Sub)
+        Dim root = MakeBook("p001.png", "p002.png")
+        Run(Sub(f)
+                Setup(f)
+                OpenBook(f, root, 1)
+                f.保存参数ToolStripMenuItem.PerformClick()
+            End Sub)
+        Run(Sub(f)
+                Assert.Equal(root, f.root)
+                Assert.Equal({"p001.png", "p002.png"}, f.ListBox3.Items.Cast(Of String))
+                Assert.Equal(340D, f.NumericUpDown3.Value)
+                Assert.Equal("p002.png", f.ListBox3.SelectedItem)
+                Assert.Equal(800, f.PictureBox1.Image.Width)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J02_Open_lists_the_pages_and_reads_the_words_list()
+        Dim root = MakeBook("p001.png", "p002.jpg")
+        File.WriteAllText(root & "notes.txt", "")
+        Run(Sub(f)
+                f.FolderBrowserDialog1.SelectedPath = root.TrimEnd(Path.DirectorySeparatorChar)
+                f.打开ToolStripMenuItem.PerformClick()
+                Assert.Equal(root, f.root)
+                Assert.Equal({"p001.png", "p002.jpg"}, f.ListBox3.Items.Cast(Of String))
+                Assert.Equal({"abbey", "abide"}, f.wordslist)
+                File.Delete(root & "wordslist.txt")
+                Calls(f, "OpenFile", root)
+                Assert.Empty(f.wordslist)
+                Assert.Equal(2, f.ListBox3.Items.Count)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J03_A_page_is_shown_with_its_column_lines_or_its_saved_markers()
+        Dim root = MakeBook("p001.png", "p002.png")
+        File.WriteAllText(root & "p003.png", "not an image")
+        Run(Sub(f)
+                Marked(f, root)
+                Assert.Equal(1.0F, f.缩比)
+                Assert.Equal({42, 422}, f.LX)
+                Markers(f)(2).Text = "ability"
+                f.另存ToolStripMenuItem.PerformClick()
+                Dim saved = File.ReadAllText(root & "p001.pdic")
+                f.ListBox3.SelectedIndex = 1
+                Assert.Empty(Markers(f))
+                f.ListBox3.SelectedIndex = 0
+                Assert.Equal(8, Markers(f).Count)
+                Assert.Equal("ability", Markers(f)(2).Text)
+                f.另存ToolStripMenuItem.PerformClick()
+                Assert.Equal(saved, File.ReadAllText(root & "p001.pdic"))
+                f.ListBox3.SelectedIndex = 2
+                Assert.Equal({"非图片"}, Messages)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J03_A_scaled_page_saves_the_same_pdic_after_reopening()
+        Dim root = MakeBook("p.png")
+        Using page As New Bitmap(root & "p.png"), wide As New Bitmap(page, 2000, 1500)
+            wide.Save(root & "wide.png", Imaging.ImageFormat.Png)
+        End Using
+        Run(Sub(f)
+                f.CheckBox_M.Checked = True
+                OpenBook(f, root, 1)
+                Assert.True(f.缩比 > 1.5F)
+                Click(f, MouseButtons.Left, 100, 77)
+                Click(f, MouseButtons.Left, 500, 201)
+                f.另存ToolStripMenuItem.PerformClick()
+                Dim saved = File.ReadAllText(root & "wide.pdic")
+                f.ListBox3.SelectedIndex = 0
+                f.ListBox3.SelectedIndex = 1
+                Assert.Equal(2, Markers(f).Count)
+                f.另存ToolStripMenuItem.PerformClick()
+                Assert.Equal(saved, File.ReadAllText(root & "wide.pdic"))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J04_Auto_marking_puts_a_marker_above_each_headword_of_each_column()
+        Dim root = MakeBook("p001.png")
+        Run(Sub(f)
+                Marked(f, root)
+                Dim m = Markers(f)
+                Assert.Equal(8, m.Count)
+                For i As Integer = 0 To 7
+                    Assert.Equal(If(i < 4, 42, 422) + 224, m(i).Left)
+                    Assert.InRange(m(i).Top, 40 + (i Mod 4) * 58, 48 + (i Mod 4) * 58)
+                Next
+                Assert.Equal(24, f.PictureBox1.Controls.Count)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J05_Mouse_marks_a_column_remarks_it_and_turns_the_page()
+        Dim root = MakeBook("p001.png", "p002.png")
+        Run(Sub(f)
+                Setup(f)
+                OpenBook(f, root)
+                Click(f, MouseButtons.Right, 421, 100)
+                Assert.Equal(4, Markers(f).Count)
+                Assert.All(Markers(f), Sub(t) Assert.Equal(421 + 224, t.Left))
+                Click(f, MouseButtons.Left, 500, 300)
+                Assert.Equal("MyTextBox5_300_421", Markers(f).Last.Name)
+                f.CheckBox_NoDraw.Checked = True
+                Click(f, MouseButtons.Left, 100, 300)
+                Assert.Equal(5, Markers(f).Count)
+                f.CheckBox_NoDraw.Checked = False
+                f.TextBox1.Text = "DELETE"
+                Click(f, MouseButtons.Right, 100, 300)
+                Assert.Equal(1, f.ListBox3.SelectedIndex)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J06_An_illustration_outline_is_drawn_and_saved()
+        Dim root = MakeBook("p001.png")
+        Run(Sub(f)
+                Setup(f)
+                OpenBook(f, root)
+                f.CheckBox_illustration.Checked = True
+                Click(f, MouseButtons.Left, 100, 100)
+                Click(f, MouseButtons.Left, 200, 100)
+                Click(f, MouseButtons.Left, 200, 180)
+                Click(f, MouseButtons.Right, 150, 150)
+                Assert.Equal("p001|P_01|1|p001|", f.PictureBox1.Controls("p001_POLYGON_#1").Text)
+                f.另存ToolStripMenuItem.PerformClick()
+                Assert.Equal("1" & vbTab & "p001|P_01|1|p001|" & vbTab & "|100,100|200,100|200,180" & vbCrLf, File.ReadAllText(root & "p001.PPP"))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J07_Marker_boxes_colour_their_words_and_answer_keys_and_hover()
+        Dim root = MakeBook("p001.png", "p002.png")
+        Run(Sub(f)
+                Marked(f, root)
+                Dim m = Markers(f)
+                For Each c In {("", Color.FromArgb(240, 240, 240)), ("abbey", Color.FromArgb(179, 253, 221)),
+                               ("|abbey noun", Color.FromArgb(255, 165, 0)), ("abbot", Color.FromArgb(252, 229, 232))}
+                    m(0).Text = c.Item1
+                    Assert.Equal(c.Item2.ToArgb, m(0).BackColor.ToArgb)
+                Next
+                Dim bar = f.PictureBox1.Controls.OfType(Of PictureBox).First(Function(b) b.Tag.Equals(m(1).Handle))
+                m(1).Text = "abide"
+                Raise(bar, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 5, 1, 0))
+                Assert.Equal("abide", f.ToolTip1.GetToolTip(bar))
+                Raise(m(1), "OnKeyDown", New KeyEventArgs(Keys.Oemtilde))
+                Assert.Equal(7, Markers(f).Count)
+                Assert.Equal(21, f.PictureBox1.Controls.Count)
+                Assert.Equal(7, File.ReadAllLines(root & "p001.pdic").Length)
+                Raise(m(2), "OnKeyDown", New KeyEventArgs(Keys.PageDown))
+                Assert.Equal(1, f.ListBox3.SelectedIndex)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J08_Save_writes_the_words_sorted_by_column_then_row()
+        Dim root = MakeBook("p001.png", "p002.png")
+        Run(Sub(f)
+                Marked(f, root)
+                Dim m = Markers(f)
+                m(0).Text = "abbey"
+                m(4).Text = "abolish"
+                f.另存ToolStripMenuItem.PerformClick()
+                Dim lines = File.ReadAllLines(root & "p001.pdic")
+                Assert.Equal(8, lines.Length)
+                Assert.Equal("abbey#42#" & m(0).Top & "#5.25#" & Fix(m(0).Top / 800 * 10000) / 100 & "#p001#@#p002", lines(0))
+                Assert.StartsWith("abolish#422#" & m(4).Top & "#", lines(4))
+                Assert.Equal(lines.OrderBy(Function(l) CInt(l.Split("#"c)(1)) * 10000 + CInt(l.Split("#"c)(2))), lines)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J09_Clear_removes_the_markers_or_empties_their_words()
+        Dim root = MakeBook("p001.png")
+        Run(Sub(f)
+                Marked(f, root)
+                Markers(f)(0).Text = "abbey"
+                f.清除文本ToolStripMenuItem.PerformClick()
+                Assert.Equal(8, Markers(f).Count)
+                Assert.All(Markers(f), Sub(t) Assert.Equal("", t.Text))
+                f.清除画线ToolStripMenuItem.PerformClick()
+                Assert.Equal(0, f.PictureBox1.Controls.Count)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J10_OCR_exports_the_read_lines_with_the_rules_and_imports_them()
+        Dim root = MakeBook("p001.png")
+        File.WriteAllLines(ReplaceRules, {"N" & vbTab & "abbey" & vbTab & "ABBEY", "R" & vbTab & " (noun|verb)$" & vbTab & " $1."})
+        Run(Sub(f)
+                Marked(f, root)
+                f.CheckBox0.Checked = True
+                f.导出文本ToolStripMenuItem.PerformClick()
+                Dim lines = File.ReadAllLines(root & "QT/p001.OCRed")
+                Assert.Equal({"000|`abbey noun.", "001|`abide verb.", "002|`ability noun.", "003|`aboard adverb",
+                              "004|`abolish verb.", "005|`abound verb.", "006|`abroad adverb", "007|`absent adjective"}, lines)
+                f.导入文本ToolStripMenuItem.PerformClick()
+                Assert.Equal(lines.Select(Function(l) l.Substring(5)), Markers(f).Select(Function(t) t.Text))
+                File.WriteAllText(root & "QT/p001.OCRed", "000|`one" & vbCrLf)
+                f.导入文本ToolStripMenuItem.PerformClick()
+                Assert.Equal({"OCR文本文件行数不正确!"}, Messages)
+                f.清除文本ToolStripMenuItem.PerformClick()
+                f.OCR到当前页ToolStripMenuItem.PerformClick()
+                Assert.Equal("abbey noun.", Markers(f)(0).Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J11_Row_cuts_are_written_per_marker()
+        Dim root = MakeBook("p001.png")
+        Run(Sub(f)
+                Marked(f, root)
+                f.词条单行切图ToolStripMenuItem.PerformClick()
+                Assert.Equal(Enumerable.Range(0, 8).Select(Function(i) "p001_" & i.ToString("000") & ".png"), File.ReadAllLines(root & "QT/PSW/p001.PSWords"))
+                Using cut As New Bitmap(root & "QT/PSW/p001_SW_007.png")
+                    Assert.Equal(New Size(341, 32), cut.Size)
+                End Using
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J12_Whole_entry_cuts_follow_the_pdic_of_each_page_in_the_range()
+        Dim root = MakeBook("p001.png", "p002.png")
+        Run(Sub(f)
+                Marked(f, root, 1)
+                f.另存ToolStripMenuItem.PerformClick()
+                f.ListBox3.SelectedIndex = 0
+                f.智能画线ToolStripMenuItem.PerformClick()
+                f.另存ToolStripMenuItem.PerformClick()
+                f.TextBox2.Text = "p001"
+                f.TextBox3.Text = "p002"
+                f.词条整体切图ToolStripMenuItem.PerformClick()
+                For Each p In {"p001", "p002"}
+                    Dim lines = File.ReadAllLines(root & "QT/PWW/" & p & ".PWWords")
+                    Assert.Equal(8, lines.Length)
+                    Assert.Equal(p & ".png|000||" & p & "_WW_000(1).png", lines(0))
+                    Assert.True(File.Exists(root & "QT/PWW/" & p & "_WW_007(1).png"))
+                Next
+                Using cut As New Bitmap(root & "QT/PWW/p001_WW_000(1).png")
+                    Assert.Equal(New Size(380, 59), cut.Size)
+                End Using
+            End Sub)
+    End Sub
+End Class
