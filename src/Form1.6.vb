@@ -278,7 +278,7 @@ Partial Public Class Form1
                             pointY1 += CInt(pointColor1.R) + pointColor1.G + pointColor1.B
                         Next
 
-                        file_right.Write(nfile_noExt & vbTab & i.ToString & vbTab & CInt(pointY1 / 765 / (PictureBox1.Width - 1) * 1000).ToString & vbNewLine)
+                        file_right.Write(nfile_noExt & vbTab & i.ToString & vbTab & CInt(pointY1 / 765 / (PictureBox1.Height - 1) * 1000).ToString & vbNewLine)
                     End If
                 Next
                 btm1.Dispose()
@@ -417,8 +417,8 @@ Partial Public Class Form1
                   If gz3(n) <> "" Then
                     ' Field 5 of each "#"-separated line decides which page a word belongs to.
                     ' Each line needs at least six fields, and consecutive lines sharing it go to
-                    ' the same page.
-                    If gz3(n).Split("#")(5) = gz3(n + 1).Split("#")(5) Then
+                    ' the same page; the last line of the file ends its page too.
+                    If n + 1 < gz3.Count AndAlso gz3(n + 1) <> "" AndAlso gz3(n).Split("#")(5) = gz3(n + 1).Split("#")(5) Then
                       file_W99.Write(gz3(n) + vbNewLine)
                     Else
                       file_W99.Write(gz3(n) + vbNewLine)

@@ -87,7 +87,8 @@ Public Module Book
             Dim msg = o.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Messages.Add(If(msg Is Nothing, o.Text, msg.GetValue(o)))
             Dim buttons = AllControls(o).OfType(Of Button)()
-            Dim b = If(buttons.FirstOrDefault(Function(x) x.DialogResult = DialogResult.Yes), buttons.FirstOrDefault(Function(x) x.DialogResult = DialogResult.OK OrElse x.Text.Replace("&", "") = "OK"))
+            Dim b = buttons.FirstOrDefault(Function(x) x.Text.Replace("&", "") = "Yes")
+            If b Is Nothing Then b = buttons.First(Function(x) x.Text.Replace("&", "") = "OK")
             b.PerformClick()
         Next
     End Sub
@@ -136,6 +137,11 @@ Public Module Book
             Application.DoEvents()
             Thread.Sleep(20)
         End While
+    End Sub
+
+    ''' <summary>Writes lines as the program's files are written, each ending in CRLF.</summary>
+    Public Sub WriteCrLf(file As String, lines As IEnumerable(Of String))
+        IO.File.WriteAllText(file, String.Concat(lines.Select(Function(l) l & vbCrLf)))
     End Sub
 
     Public Function Markers(f As Form1) As List(Of TextBox)

@@ -267,4 +267,169 @@ Public Class JobsTests
                 End Using
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub J13_Parameters_are_saved_and_loaded_back()
+        Dim root = MakeBook("p001.png")
+        Run(Sub(f)
+                Setup(f)
+                OpenBook(f, root)
+                f.ComboBox1.SelectedIndex = 3
+                f.保存参数ToolStripMenuItem.PerformClick()
+                Assert.Equal(root & "@p001.png", File.ReadAllText(LastOpened))
+                Dim fields = File.ReadAllText(root & "_Mysettings.ini").Split("@"c)
+                Assert.Equal({root, "p001.png", "2", "40", "340", "40"}, fields.Take(6))
+                Assert.Equal(32, fields.Length)
+                f.NumericUpDown3.Value = 500
+                f.NumericUpDown16.Value = 9
+                f.ComboBox1.SelectedIndex = 0
+                f.载入参数ToolStripMenuItem.PerformClick()
+                Assert.Equal(340D, f.NumericUpDown3.Value)
+                Assert.Equal(5D, f.NumericUpDown16.Value)
+                Assert.Equal("fra", f.ComboBox1.SelectedItem)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J14_Proofreading_lists_the_words_list_and_reloads_it()
+        Dim root = MakeBook("p001.png")
+        Run(Sub(f)
+                OpenBook(f, root)
+                f.校对ToolStripMenuItem.PerformClick()
+                Dim f2 As Form2 = Global.Picture_Capture_Ralvirel.My.MyProject.Forms.Form2
+                Assert.True(f2.Visible)
+                Assert.Equal({"abbey", "abide"}, f2.ListBox1.Items.Cast(Of String))
+                Assert.Equal(12.0F, f2.ListBox1.Font.Size)
+                f2.TextBox1.Text = "p001 done"
+                f2.F2_Font_Size = 16
+                f2.F2_Font_Style = "Bold+Italic"
+                f.保存参数ToolStripMenuItem.PerformClick()
+                File.WriteAllLines(root & "wordslist.txt", {"abbot"})
+                f.重载校对ToolStripMenuItem.PerformClick()
+                f2 = Global.Picture_Capture_Ralvirel.My.MyProject.Forms.Form2
+                Assert.True(f2.Visible)
+                Assert.Equal({"abbot"}, f2.ListBox1.Items.Cast(Of String))
+                Assert.Equal("p001 done", f2.TextBox1.Text)
+                Assert.Equal(16.0F, f2.ListBox1.Font.Size)
+                Assert.Equal(FontStyle.Bold Or FontStyle.Italic, f2.ListBox1.Font.Style)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J15_Automatic_modes_work_each_next_page_and_stop_at_the_last()
+        Dim root = MakeBook("p001.png", "p002.png")
+        Run(Sub(f)
+                Setup(f)
+                OpenBook(f, root)
+                f.NumericUpDown16.Value = 1
+                For Each mode In {f.CheckBox_AutoDraw, f.CheckBox_AutoOCR, f.CheckBox_Auto_Split}
+                    f.ListBox3.SelectedIndex = 0
+                    Raise(mode, "OnClick", EventArgs.Empty)
+                    Assert.True(f.Timer1.Enabled)
+                    WaitFor(Function() Not mode.Checked, 10)
+                    Assert.False(mode.Checked)
+                    Assert.False(f.Timer1.Enabled)
+                    Assert.Equal(1, f.ListBox3.SelectedIndex)
+                Next
+                Assert.StartsWith("abbey noun#42#", File.ReadAllLines(root & "p002.pdic")(0))
+                Assert.Equal(8, File.ReadAllLines(root & "QT/PWW/p002.PWWords").Length)
+                Assert.False(File.Exists(root & "p001.pdic"))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J16_Go_to_page_selects_the_named_page_or_says_it_is_unknown()
+        Dim root = MakeBook("p001.png", "p002.png")
+        Run(Sub(f)
+                Setup(f)
+                OpenBook(f, root)
+                f.TextBox1.Text = "p002"
+                f.Button1.PerformClick()
+                Assert.Equal(1, f.ListBox3.SelectedIndex)
+                f.TextBox1.Text = ""
+                f.Button1.PerformClick()
+                f.TextBox1.Text = "p009"
+                f.Button1.PerformClick()
+                Assert.Equal({"请输入正确的页面文件名!", "请输入正确的页面文件名!"}, Messages)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J17_Page_profiles_list_the_brightness_of_rows_and_columns()
+        Dim root = MakeBook("p001.png", "p002.png")
+        Run(Sub(f)
+                Setup(f)
+                OpenBook(f, root)
+                f.TextBox2.Text = "40"
+                f.TextBox3.Text = "49"
+                For Each c In {("TOP", "_PIC_LINE_PX_DATA.txt"), ("RIGHT", "_PIC_RIGHT_PX_DATA.txt")}
+                    f.TextBox1.Text = c.Item1
+                    f.Button2.PerformClick()
+                    Dim lines = File.ReadAllLines(root & c.Item2)
+                    Assert.Equal(20, lines.Length)
+                    Assert.Equal("p001" & vbTab & "40" & vbTab & "1000", lines(0))
+                    Assert.StartsWith("p002" & vbTab & "49" & vbTab, lines(19))
+                    Assert.InRange(CInt(lines(19).Split(vbTab)(2)), 1, 999)
+                Next
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J18_Words_of_pages_go_into_the_pdic_files_of_the_range()
+        Dim root = MakeBook("p001.png", "p002.png", "p003.png")
+        Run(Sub(f)
+                Marked(f, root, 1)
+                f.另存ToolStripMenuItem.PerformClick()
+                Dim drawn = File.ReadAllLines(root & "p002.pdic")
+                File.Copy(root & "p002.pdic", root & "p001.pdic")
+                f.ListBox3.SelectedIndex = 2
+                WriteCrLf(root & "_WordsOfPages.txt", Enumerable.Range(1, 16).Select(Function(i) "w" & i))
+                f.TextBox2.Text = "p001"
+                f.TextBox3.Text = "p002"
+                f.Button2.PerformClick()
+                Assert.Equal("本操作会替代所选范围内页面的所有词条! 是否继续?", Messages(0))
+                Assert.StartsWith("选定范围内页面: p001.png 至 p002.png", Messages(1))
+                Assert.Equal("w9" & drawn(0).Substring(drawn(0).IndexOf("#")), File.ReadAllLines(root & "p002.pdic")(0))
+                Assert.Equal(8, File.ReadAllLines(root & "p001.pdic").Length)
+
+                f.CheckBox4.Checked = True
+                f.CheckBox_NoDraw.Checked = True
+                WriteCrLf(root & "_WordsOfPages.txt", drawn.Take(3).Select(Function(l) "new" & l.Replace("#p002#p001#", "#p001#@#")).Concat(drawn.Skip(3)))
+                f.Button2.PerformClick()
+                Assert.Equal(3, File.ReadAllLines(root & "p001.pdic").Length)
+                Assert.Equal(5, File.ReadAllLines(root & "p002.pdic").Length)
+
+                f.TextBox1.Text = "START"
+                f.Button2.PerformClick()
+                Assert.Equal(4, File.ReadAllLines(root & "QT/PWW/p001.PWWords").Length)
+                Assert.Equal(6, File.ReadAllLines(root & "QT/PWW/p002.PWWords").Length)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J19_OCR_reads_with_the_chosen_language()
+        Dim root = MakeBook("p001.png")
+        Run(Sub(f)
+                Marked(f, root)
+                f.ComboBox1.SelectedIndex = 3
+                f.OCR到当前页ToolStripMenuItem.PerformClick()
+                ' The French legacy model reads b as h where the English one does not.
+                Assert.Equal("ahhey noun", Markers(f)(0).Text)
+                Assert.Equal(Heads(1), Markers(f).Skip(4).Select(Function(t) t.Text))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J20_J21_Markers_hide_and_their_bars_take_the_line_height()
+        Dim root = MakeBook("p001.png")
+        Run(Sub(f)
+                Marked(f, root)
+                f.CheckBox_NoShow.Checked = True
+                Assert.All(f.PictureBox1.Controls.Cast(Of Control), Sub(c) Assert.False(c.Visible))
+                f.CheckBox_NoShow.Checked = False
+                Assert.All(f.PictureBox1.Controls.Cast(Of Control), Sub(c) Assert.True(c.Visible))
+                f.NumericUpDown12.Value = 6
+                Assert.All(f.PictureBox1.Controls.OfType(Of PictureBox), Sub(b) Assert.Equal(6, b.Height))
+            End Sub)
+    End Sub
 End Class
