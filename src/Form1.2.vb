@@ -47,13 +47,16 @@ Partial Public Class Form1
             If CheckBox_illustration.CheckState = CheckState.Unchecked Then Save_Pdic() 'PPT模式不需要Save.
         ElseIf (e.KeyValue = 13) Or (e.KeyValue = 40) Then
             ' Key 13 is Enter and key 40 is Down arrow. Both move focus to the next control, and
-            ' Up arrow moves back one.
-            System.Windows.Forms.SendKeys.Send("{TAB}")
+            ' Up arrow moves back one. Focus moves as the Tab key moves it: SendKeys does not
+            ' reach the controls under Mono.
+            SelectNextControl(sender, True, True, True, True)
         ElseIf e.KeyValue = 38 Then
-            System.Windows.Forms.SendKeys.Send("+{TAB}")
+            SelectNextControl(sender, False, True, True, True)
         ElseIf e.KeyValue = 33 Then
             ' Page Up moves focus back five controls. Page Down moves to the next ListBox3 item.
-            System.Windows.Forms.SendKeys.Send("+{TAB 5}")
+            For k As Integer = 1 To 5
+                SelectNextControl(SplitContainer2.ActiveControl, False, True, True, True)
+            Next
         ElseIf e.KeyValue = 34 Then
             ListBox3.SelectedIndex += 1
         End If

@@ -296,7 +296,10 @@ Partial Public Class Form1
 
     Private Function OCR_PIC(ByVal x As Integer, ByVal y As Integer, ByVal w As Integer, ByVal h As Integer) As String
         Dim rect As Rectangle = New Rectangle(x, y, w, h)
-        Dim btmp_org As Bitmap = New Bitmap(nfile)
+        ' The crop is taken from a 32-bit copy: GDI+ under Mono cuts 1-bit pages wrongly.
+        Dim page As Bitmap = New Bitmap(nfile)
+        Dim btmp_org As Bitmap = New Bitmap(page)
+        page.Dispose()
         Dim cloned As Bitmap = btmp_org.Clone(rect, btmp_org.PixelFormat)
         Dim txt As String = OCR(cloned)
         btmp_org.Dispose()

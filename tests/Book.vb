@@ -43,6 +43,25 @@ Public Module Book
         End Using
     End Sub
 
+    ''' <summary>The page of MakePage in one bit per pixel, as a bilevel scan is stored.</summary>
+    Public Sub MakeBilevelPage(file As String)
+        MakePage(file)
+        Using page As New Bitmap(file), bits As New Bitmap(page.Width, page.Height, Imaging.PixelFormat.Format1bppIndexed)
+            Dim data = bits.LockBits(New Rectangle(Point.Empty, bits.Size), Imaging.ImageLockMode.WriteOnly, bits.PixelFormat)
+            Dim row(data.Stride - 1) As Byte
+            For y As Integer = 0 To page.Height - 1
+                Array.Clear(row, 0, row.Length)
+                For x As Integer = 0 To page.Width - 1
+                    If page.GetPixel(x, y).R > 127 Then row(x \ 8) = row(x \ 8) Or CByte(128 >> (x Mod 8))
+                Next
+                Runtime.InteropServices.Marshal.Copy(row, 0, data.Scan0 + y * data.Stride, row.Length)
+            Next
+            bits.UnlockBits(data)
+            page.Dispose()
+            bits.Save(file, Imaging.ImageFormat.Png)
+        End Using
+    End Sub
+
     ''' <summary>The folder of the program, where _LastOpened.ini and _Replace.txt lie.</summary>
     Public ReadOnly Property ProgramDir As String
         Get

@@ -173,6 +173,13 @@ Public Class JobsTests
                 Assert.Equal(7, Markers(f).Count)
                 Assert.Equal(21, f.PictureBox1.Controls.Count)
                 Assert.Equal(7, File.ReadAllLines(root & "p001.pdic").Length)
+                Raise(m(0), "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                Assert.Same(m(2), f.SplitContainer2.ActiveControl)
+                Raise(m(2), "OnKeyDown", New KeyEventArgs(Keys.Up))
+                Assert.Same(m(0), f.SplitContainer2.ActiveControl)
+                m(7).Select()
+                Raise(m(7), "OnKeyDown", New KeyEventArgs(Keys.PageUp))
+                Assert.Same(m(2), f.SplitContainer2.ActiveControl)
                 Raise(m(2), "OnKeyDown", New KeyEventArgs(Keys.PageDown))
                 Assert.Equal(1, f.ListBox3.SelectedIndex)
             End Sub)
@@ -228,6 +235,17 @@ Public Class JobsTests
                 f.清除文本ToolStripMenuItem.PerformClick()
                 f.OCR到当前页ToolStripMenuItem.PerformClick()
                 Assert.Equal("abbey noun.", Markers(f)(0).Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub J10_OCR_reads_a_bilevel_page()
+        Dim root = MakeBook()
+        MakeBilevelPage(root & "p001.png")
+        Run(Sub(f)
+                Marked(f, root)
+                f.OCR到当前页ToolStripMenuItem.PerformClick()
+                Assert.Equal(Heads(0).Concat(Heads(1)), Markers(f).Select(Function(t) t.Text))
             End Sub)
     End Sub
 
