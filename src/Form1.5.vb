@@ -276,9 +276,10 @@ Partial Public Class Form1
             ' Ceiling undoes the Fix of Save_Pdic, so saving again gives the same numbers.
             Dim x As Integer = Math.Ceiling(a(1) / 缩比 - 0.001)
             Dim y As Integer = Math.Ceiling(a(2) / 缩比 - 0.001)
+            ' The column of a word follows 栏宽_标, as in the whole-entry cuts.
             Dim c As Integer = 0
             For j As Integer = 1 To LS - 1
-                If Math.Abs(LX(j) - x) < Math.Abs(LX(c) - x) Then c = j
+                If x > 栏宽_标 * j Then c = j
             Next
             LX(c) = x
             DrawPB(i, a(0), x, y, 栏宽_标, NumericUpDown12.Value)
