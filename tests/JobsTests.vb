@@ -184,6 +184,10 @@ Public Class JobsTests
                 m(7).Select()
                 Raise(m(7), "OnKeyDown", New KeyEventArgs(Keys.PageUp))
                 Assert.Same(m(2), f.SplitContainer2.ActiveControl)
+                f.WindowState = FormWindowState.Normal
+                f.Height = 250
+                Raise(m(2), "OnKeyDown", New KeyEventArgs(Keys.Down))
+                Assert.True(f.SplitContainer2.Panel2.VerticalScroll.Value > 0)
                 Raise(m(2), "OnKeyDown", New KeyEventArgs(Keys.PageDown))
                 Assert.Equal(1, f.ListBox3.SelectedIndex)
             End Sub)
