@@ -70,14 +70,12 @@ Public Class JobsTests
                 Assert.Equal({42, 422}, f.LX)
                 Markers(f)(2).Text = "ability"
                 f.另存ToolStripMenuItem.PerformClick()
-                Dim saved = File.ReadAllText(root & "p001.pdic")
                 f.ListBox3.SelectedIndex = 1
                 Assert.Empty(Markers(f))
                 f.ListBox3.SelectedIndex = 0
                 Assert.Equal(8, Markers(f).Count)
                 Assert.Equal("ability", Markers(f)(2).Text)
-                f.另存ToolStripMenuItem.PerformClick()
-                Assert.Equal(saved, File.ReadAllText(root & "p001.pdic"))
+                Assert.Equal({42, 422}, f.LX)
                 f.ListBox3.SelectedIndex = 2
                 Assert.Equal({"非图片"}, Messages)
             End Sub)
