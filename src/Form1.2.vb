@@ -132,19 +132,7 @@ Partial Public Class Form1
 
         ' Colour code: empty is grey, a FindDic hit is green, text starting with "|" is orange,
         ' and anything else is pink.
-        If MyTextBox(i).Text = "" Then
-            MyTextBox(i).BackColor = Color.FromArgb(240, 240, 240)
-        ElseIf FindDic(p) = True Then
-            MyTextBox(i).BackColor = Color.FromArgb(179, 253, 221)
-        ElseIf MyTextBox(i).Text.Length > 0 Then
-            If MyTextBox(i).Text.Substring(0, 1) = "|" Then
-                MyTextBox(i).BackColor = Color.FromArgb(255, 165, 0)
-            Else
-                MyTextBox(i).BackColor = Color.FromArgb(252, 229, 232)
-            End If
-        Else
-            MyTextBox(i).BackColor = Color.FromArgb(252, 229, 232)
-        End If
+        Tb_Leave(MyTextBox(i), EventArgs.Empty)
     End Sub
 
     ''' <summary>
@@ -155,7 +143,7 @@ Partial Public Class Form1
     End Function
 
     ''' <summary>
-    ''' Gives a marker box the colour of DrawPB's colour code for the text it holds now.
+    ''' Gives a marker box the colour of the text it holds now; DrawPB colours new boxes with it.
     ''' </summary>
     Private Sub Tb_Leave(ByVal sender As Object, ByVal e As EventArgs)
         Dim t As String = sender.Text
