@@ -159,7 +159,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub Tb_Focus(ByVal sender As Object, ByVal e As EventArgs)
-        SplitContainer2.Panel2.ScrollControlIntoView(sender)
+        ' Mono's ScrollControlIntoView overshoots for a box inside PictureBox1 (each call adds the
+        ' scroll the panel already has), so the panel is scrolled by the box's place here.
+        Dim p As Panel = SplitContainer2.Panel2, t As Integer = PictureBox1.Top + sender.Top
+        Dim d As Integer = Math.Min(t, Math.Max(0, t + sender.Height - p.ClientSize.Height))
+        If d <> 0 Then p.AutoScrollPosition = New Point(-p.AutoScrollPosition.X, d - p.AutoScrollPosition.Y)
     End Sub
 
     ''' <summary>

@@ -182,10 +182,20 @@ Public Class JobsTests
                 m(7).Select()
                 Raise(m(7), "OnKeyDown", New KeyEventArgs(Keys.PageUp))
                 Assert.Same(m(2), f.SplitContainer2.ActiveControl)
+                For Each y In {100, 158, 216, 274}
+                    Click(f, MouseButtons.Left, 100, y)
+                Next
                 f.WindowState = FormWindowState.Normal
                 f.Height = 250
-                Raise(m(2), "OnKeyDown", New KeyEventArgs(Keys.Down))
-                Assert.True(f.SplitContainer2.Panel2.VerticalScroll.Value > 0)
+                Dim p = f.SplitContainer2.Panel2
+                m(0).Select()
+                For i As Integer = 1 To 10
+                    Dim box As Control = f.SplitContainer2.ActiveControl
+                    Raise(box, "OnKeyDown", New KeyEventArgs(Keys.Down))
+                    Assert.NotSame(box, f.SplitContainer2.ActiveControl)
+                    box = f.SplitContainer2.ActiveControl
+                    Assert.True(p.ClientRectangle.Contains(p.RectangleToClient(box.Parent.RectangleToScreen(box.Bounds))), $"{i}: {p.RectangleToClient(box.Parent.RectangleToScreen(box.Bounds))}")
+                Next
                 Raise(m(2), "OnKeyDown", New KeyEventArgs(Keys.PageDown))
                 Assert.Equal(1, f.ListBox3.SelectedIndex)
             End Sub)
