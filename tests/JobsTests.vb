@@ -194,7 +194,8 @@ Public Class JobsTests
                     Raise(box, "OnKeyDown", New KeyEventArgs(Keys.Down))
                     Assert.NotSame(box, f.SplitContainer2.ActiveControl)
                     box = f.SplitContainer2.ActiveControl
-                    Assert.True(p.ClientRectangle.Contains(p.RectangleToClient(box.Parent.RectangleToScreen(box.Bounds))), $"{i}: {p.RectangleToClient(box.Parent.RectangleToScreen(box.Bounds))}")
+                    Dim r = p.RectangleToClient(box.Parent.RectangleToScreen(box.Bounds))
+                    Assert.True(p.ClientRectangle.Contains(r), $"{i}: {r}")
                 Next
                 Raise(m(2), "OnKeyDown", New KeyEventArgs(Keys.PageDown))
                 Assert.Equal(1, f.ListBox3.SelectedIndex)
