@@ -10,21 +10,27 @@ Partial Public Class Form1
         Dim former_VS = SplitContainer2.Panel2.VerticalScroll.Value
 
         If e.KeyValue = "192" Then '按`键时消除所在文本框.
-            ' The loop runs backwards so RemoveAt does not shift controls not yet visited. Exit
-            ' For stops at the first match, so one key press removes one bar.
+            ' The loop runs backwards so removing a control does not shift controls not yet visited.
+            ' Exit For stops at the first match, so one key press removes one bar.
             For nn As Integer = PictureBox1.Controls.Count - 1 To 0 Step -1 '将画线去除.
 
                 If TypeOf PictureBox1.Controls(nn) Is PictureBox Then
                     ' DrawPB and DrawPPP store the textbox Handle in the Tag of its bar and its
                     ' label. That value is the only link used here to find them.
                     If PictureBox1.Controls(nn).Tag = sender.handle Then
-                        PictureBox1.Controls.RemoveAt(nn)
+                        PictureBox1.Controls(nn).Dispose()
 
                         If sender.name.contains("_POLYGON_") Then '若为polygon, 需消除其在内存中的数值.
                             ' The number after "#" is the 1-based polygon number that DrawPPP puts
                             ' in the name, so "_POLYGON_#3" removes Polygons(2). Only the part
                             ' after the first "#" is read, so nfile_noExt must not contain "#".
-                            Polygons.RemoveAt(sender.Name.Split("#")(1) - 1)
+                            ' The boxes of later polygons move down one number with their list
+                            ' place.
+                            Dim k As Integer = sender.Name.Split("#")(1)
+                            Polygons.RemoveAt(k - 1)
+                            For Each c As Control In PictureBox1.Controls
+                                If c.Name.Contains("_POLYGON_#") AndAlso c.Name.Split("#")(1) > k Then c.Name = c.Name.Split("#")(0) & "#" & (c.Name.Split("#")(1) - 1)
+                            Next
                         End If
 
                         Exit For
@@ -36,13 +42,13 @@ Partial Public Class Form1
 
                 If TypeOf PictureBox1.Controls(nn) Is Label Then
                     If PictureBox1.Controls(nn).Tag = sender.handle Then
-                        PictureBox1.Controls.RemoveAt(nn)
+                        PictureBox1.Controls(nn).Dispose()
                         Exit For
                     End If
                 End If
             Next
 
-            PictureBox1.Controls.Remove(sender)
+            sender.Dispose()
             SplitContainer2.Panel2.VerticalScroll.Value = former_VS
             If CheckBox_illustration.CheckState = CheckState.Unchecked Then Save_Pdic() 'PPT模式不需要Save.
         ElseIf (e.KeyValue = 13) Or (e.KeyValue = 40) Then
@@ -53,12 +59,13 @@ Partial Public Class Form1
         ElseIf e.KeyValue = 38 Then
             SelectNextControl(sender, False, True, True, True)
         ElseIf e.KeyValue = 33 Then
-            ' Page Up moves focus back five controls. Page Down moves to the next ListBox3 item.
+            ' Page Up moves focus back five controls. Page Down moves to the next ListBox3 item, if
+            ' there is one.
             For k As Integer = 1 To 5
                 SelectNextControl(SplitContainer2.ActiveControl, False, True, True, True)
             Next
         ElseIf e.KeyValue = 34 Then
-            ListBox3.SelectedIndex += 1
+            If ListBox3.SelectedIndex < ListBox3.Items.Count - 1 Then ListBox3.SelectedIndex += 1
         End If
     End Sub
 

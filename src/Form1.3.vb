@@ -157,7 +157,9 @@ pansr:
 
                     ' Search ±3% of GAP around the expected boundary, at (LN-1)*CInt(100/LS)
                     ' percent. E.g. LS=3 gives 33, so LN=2 scans 30%–36% of GAP past
-                    ' NumericUpDown22.
+                    ' NumericUpDown22. Without a white column there, the gap is taken where the
+                    ' evenly spaced columns put it.
+                    xr = 起始x(LN - 1) - 中隔_标
                     For w = NumericUpDown22.Value + CInt(GAP * ((LN - 1) * CInt(100 / LS) - 3) / 100) To NumericUpDown22.Value + CInt(GAP * ((LN - 1) * CInt(100 / LS) + 3) / 100)
                         For y = 起始y To (pbox.Height - 1)
                             Dim cpixel As Color = pbox.GetPixel(w, y)
@@ -481,16 +483,20 @@ qxc:
 
 
             Me.Text = "已经画好 " & nfile_noExt & " ： " & CInt(PictureBox1.Controls.Count.ToString / 3).ToString
-            ' The bitmap now belongs to the picture box, so it is not disposed here.
+            ' The bitmap now belongs to the picture box, so it is not disposed here; the one it
+            ' replaces is.
+            If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
             PictureBox1.Image = pbox
             PictureBox1.Refresh()
             g.Dispose()
+            mypen1.Dispose()
 
             nbit.Dispose()
             thumb_img.Dispose()
             SplitContainer2.Panel2.Focus()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
 

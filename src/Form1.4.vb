@@ -17,6 +17,7 @@ Partial Public Class Form1
         ' Drawing one pixel past the canvas makes the scaled image reach the right and bottom
         ' edges.
         g.DrawImage(来源画板, 0, 0, 画板.Width + 1, 画板.Height + 1)
+        g.Dispose()
         Return 画板
     End Function
 
@@ -27,6 +28,7 @@ Partial Public Class Form1
     Public Function IsValidImage(ByVal filename As String) As Boolean
         Try
             Dim newImage As Image = Image.FromFile(filename)
+            newImage.Dispose()
         Catch ex As OutOfMemoryException
             Return False
         End Try
@@ -61,7 +63,9 @@ Partial Public Class Form1
                 ' draw polygons
                 e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
                 For Each polygon In Polygons
-                    e.Graphics.FillPolygon(New SolidBrush(myBrush_Eng), polygon.ToArray)
+                    Using polygon_brush = New SolidBrush(myBrush_Eng)
+                        e.Graphics.FillPolygon(polygon_brush, polygon.ToArray)
+                    End Using
                     e.Graphics.DrawPolygon(myPen, polygon.ToArray)
                 Next
                 ' draw current polygon
@@ -79,6 +83,7 @@ Partial Public Class Form1
                 End If
             End If
             penLine.Dispose()
+            myPen.Dispose()
         End If
     End Sub
 
@@ -156,10 +161,12 @@ Partial Public Class Form1
             Else
                 If NewPolygon Is Nothing = False Then
                     If e.Button = MouseButtons.Right Then
-                        ' A right click keeps the outline only if it has at least two points.
-                        ' NewPolygon is cleared either way.
-                        If NewPolygon.Count > 1 Then Polygons.Add(NewPolygon)
-                        DrawPPP(PictureBox1.Controls.Count / 3 + 1, "", NewPolygon(0).X, NewPolygon(0).Y, Polygons.Count)
+                        ' A right click keeps the outline, and gives it its box, only if it has
+                        ' at least two points. NewPolygon is cleared either way.
+                        If NewPolygon.Count > 1 Then
+                            Polygons.Add(NewPolygon)
+                            DrawPPP(PictureBox1.Controls.Count / 3 + 1, "", NewPolygon(0).X, NewPolygon(0).Y, Polygons.Count)
+                        End If
                         NewPolygon = Nothing
                     Else
                         ' A click on the same spot as the last vertex is not added twice.
@@ -210,7 +217,7 @@ Partial Public Class Form1
                 ListBox3.Items.Add(fi.Name)
             Next
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -248,7 +255,10 @@ Partial Public Class Form1
                     Dim OCR_engine2 = New Tesseract.TesseractEngine("./tessdata", "eng", Tesseract.EngineMode.TesseractOnly)
                     txt = ""
                     Dim o As String
-                    txt = OCR_engine2.Process(pic).GetText().Trim()
+                    Dim a2 = OCR_engine2.Process(pic)
+                    txt = a2.GetText().Trim()
+                    a2.Dispose()
+                    OCR_engine2.Dispose()
                     If txt.Split(vbLf)(0).Split(" ").Count > 1 Then
                         txt = txt.Split(vbLf)(0)
                     Else
@@ -300,6 +310,8 @@ Partial Public Class Form1
         Dim page As Bitmap = New Bitmap(nfile)
         Dim btmp_org As Bitmap = New Bitmap(page)
         page.Dispose()
+        ' A row near the page's edge is cut where the page ends.
+        rect.Intersect(New Rectangle(Point.Empty, btmp_org.Size))
         Dim cloned As Bitmap = btmp_org.Clone(rect, btmp_org.PixelFormat)
         Dim txt As String = OCR(cloned)
         btmp_org.Dispose()
@@ -309,10 +321,12 @@ Partial Public Class Form1
 
     Private Sub cloneBitmap(ByVal option_n As Integer, ByVal i As String, ByVal x As Integer,
                             ByVal y As Integer, ByVal w As Integer, ByVal h As Integer)
-        ' The bounds are the displayed picture size times 缩比, in image pixels. Only the width is
-        ' clipped to the right edge, and the crop name is logged to _file_err.txt.
+        ' The bounds are the displayed picture size times 缩比, in image pixels. The width and the
+        ' height are clipped to the right and bottom edges, and the crop name is logged to
+        ' _file_err.txt.
         If (x > PictureBox1.Width * 缩比) Or (y > PictureBox1.Height * 缩比) Or (x + w > PictureBox1.Width * 缩比) Or (y + h > PictureBox1.Height * 缩比) Then
-            w = PictureBox1.Width * 缩比 - x
+            w = Math.Min(w, PictureBox1.Width * 缩比 - x)
+            h = Math.Min(h, PictureBox1.Height * 缩比 - y)
             Dim writer_err As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(root & "\QT\_file_err.txt", True, utf8WithoutBom)
             writer_err.Write(nfile_noExt & i & ".png" & vbCrLf)
             writer_err.Close()
@@ -424,7 +438,7 @@ Partial Public Class Form1
                 ' height.
                 TXT_Y(ii) = Fix((TB.Location.Y - NumericUpDown9.Value) * 缩比)
                 cloneBitmap(0, "_SW_" & ii.ToString("000"), TXT_X(ii), TXT_Y(ii), w, h)
-                writer_P.Write(nfile_noExt & "_" & ii.ToString("000") & ".png" & vbCrLf)
+                writer_P.Write(nfile_noExt & "_SW_" & ii.ToString("000") & ".png" & vbCrLf)
                 Me.Text = "导出词条单行切图中..." & (ii + 1).ToString() & "/" & N_Tbs.ToString()
                 ii = ii + 1
             Next

@@ -18,7 +18,7 @@ Partial Public Class Form1
         ' branch exits before any of them is indexed.
         Dim PPW(n_sum - 1) As String, PX(n_sum - 1) As Integer, PY(n_sum - 1) As Integer, H(n_sum - 1) As Integer
 
-        Dim B_Source = From pp As TextBox In PictureBox1.Controls.OfType(Of TextBox) Order By pp.Location.Y, pp.Location.X
+        Dim B_Source = From pp As TextBox In PictureBox1.Controls.OfType(Of TextBox) Order By pp.Location.X, pp.Location.Y
 
         Dim iii As Integer = 0
         For Each pp In B_Source
@@ -119,7 +119,7 @@ Partial Public Class Form1
                 End If
 
                 If PY(i + 1) - LN_START0 * 缩比 > 行高 * 缩比 Then
-                    Dove(PY(i + 1))
+                    Dove(PX(i + 1))
                     cloneBitmap(1, "_WW_" & i.ToString("000") & "(2)", PX(i + 1), LN_START0 * 缩比, (LLL + LX(0) * 0.5) * 缩比 - 1, PY(i + 1) - (LN_START0 - NumericUpDown9.Value) * 缩比)
                     ftd.Write(nfile_noExt & "|" & i.ToString("000") & "|" & PPW(i) & "|" & nfile_noExt & "_WW_" & i.ToString("000") & "(2).png" & vbCrLf)
                     Me.Text = nfile_noExt & "|" & i.ToString("000") & "|" & PPW(i) & "|" & nfile_noExt & "_WW_" & i.ToString("000") & "(2).png" & vbCrLf
@@ -242,6 +242,7 @@ Partial Public Class Form1
                 缩比 = img0.Width / (SplitContainer2.Panel2.Width - 20)
             End If
             Dim img1 As Bitmap = ResizingBitmap(1 / 缩比, img0)
+            img0.Dispose()
             PictureBox1.Image = img1
 
 

@@ -166,6 +166,7 @@ Partial Public Class Form1
   Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
     ' Language data is looked up in a tessdata folder relative to the current directory. The
     ' selected item must match a trained-data name there.
+    OCR_engine.Dispose()
     OCR_engine = New TesseractEngine("./tessdata", ComboBox1.SelectedItem.ToString(), EngineMode.TesseractOnly)
   End Sub
   Private Sub CheckBox_CheckStateChanged(sender As Object, e As EventArgs) Handles NumericUpDown16.ValueChanged, CheckBox_Save.CheckStateChanged, CheckBox_AutoDraw.CheckStateChanged, CheckBox_AutoOCR.CheckStateChanged, CheckBox_Auto_Split.CheckStateChanged
@@ -185,7 +186,7 @@ Partial Public Class Form1
             Draw_Auto_Pages()
         ElseIf CheckBox_AutoOCR.CheckState = CheckState.Checked Then
             OCR_Auto_Pages()
-        ElseIf CheckBox3.CheckState = CheckState.Checked Then
+        ElseIf CheckBox_Auto_Split.CheckState = CheckState.Checked Then
             Split_Auto_Pages()
         End If
     End Sub
@@ -325,9 +326,11 @@ Partial Public Class Form1
                                     Dim fp9 As String = System.IO.Path.GetDirectoryName(pdicpath) & "\" & System.IO.Path.GetFileNameWithoutExtension(pdicpath) & ".pdic"
                                     Dim pdic_Exists As Boolean = My.Computer.FileSystem.FileExists(fp9)
                                     If pdic_Exists = True Then
-                                        ' Pending edits are written before the .pdic is read back,
-                                        ' so the rewrite starts from the latest state.
-                                        Save_Pdic()
+                                        ' Pending edits are written before the first .pdic is read
+                                        ' back, so the rewrite starts from the latest state. Later
+                                        ' saves would put the words on screen back over a page
+                                        ' already done.
+                                        If k = 0 Then Save_Pdic()
                                         Dim file_R9 As TextReader = File.OpenText(fp9)
                                         Dim gz5() As String = Split(file_R9.ReadToEnd, vbNewLine)
                                         file_R9.Close()
@@ -336,9 +339,9 @@ Partial Public Class Form1
                                             If gz5(n) <> "" Then
                                                 Dim a_l = gz5(n).IndexOf("#")
                                                 ' Any text before the first "#" is treated as an old
-                                                ' word and dropped. When "#" is at index 0 or 1, the
-                                                ' line is kept whole.
-                                                If a_l > 1 Then
+                                                ' word and dropped. When "#" is at index 0, the line
+                                                ' is kept whole.
+                                                If a_l > 0 Then
                                                     gz5(n) = gz5(n).Substring(a_l, gz5(n).Length - a_l)
                                                 End If
                                                 ' With CheckBox4 checked, only the remainder is
@@ -347,9 +350,9 @@ Partial Public Class Form1
                                                     file_W9.Write("" + gz5(n) + vbNewLine)
                                                 Else
                                                     ' Words are paired by line position: word G + n goes
-                                                    ' onto .pdic line n. The word list must line up
-                                                    ' one-to-one with the pages' lines.
-                                                    file_W9.Write(gz3(G + n) + gz5(n) + vbNewLine)
+                                                    ' onto .pdic line n. Lines past the end of the word
+                                                    ' list are written without a word.
+                                                    file_W9.Write(If(G + n < gz3.Count, gz3(G + n), "") + gz5(n) + vbNewLine)
                                                 End If
                                             End If
                                         Next
@@ -406,6 +409,10 @@ Partial Public Class Form1
             For k = 0 To j - i
               Dim pdicpath As String = root + ListBox3.Items(i + k)
               Dim fp99 As String = System.IO.Path.GetDirectoryName(pdicpath) & "\" & System.IO.Path.GetFileNameWithoutExtension(pdicpath) & ".pdic"
+              If Not My.Computer.FileSystem.FileExists(fp99) Then
+                MessageBox.Show("本页面无.pdic文件, 请先画线!" + vbNewLine & ListBox3.Items(i + k))
+                Continue For
+              End If
               Dim file_R9 As TextReader = File.OpenText(fp99)
               Dim gz5() As String = Split(file_R9.ReadToEnd, vbNewLine)
               file_R9.Close()

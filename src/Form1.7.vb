@@ -272,16 +272,17 @@ Partial Public Class Form1
                                 ' Whole columns between this entry's column and the next entry's
                                 ' column hold only this entry. For example, with this entry in
                                 ' column 0 and the next in column 3, columns 1 and 2 are written
-                                ' as (2) and (3), and the top of column 3 as (4).
+                                ' as (2) and (3), and the top of column 3 as (4); from column 1 to
+                                ' column 4 the numbers are the same.
                                 If local_maxindex - belowbackword > 1 Then
-                                    For lk2 = belowbackword To local_maxindex - belowbackword - 2
+                                    For lk2 = belowbackword To local_maxindex - 2
 
-                                        cloneBitmap_PDIC(selectfileadd, "_WW_" & deltabig.ToString("000") & "(" & (lk2 + 2).ToString() & ")",
+                                        cloneBitmap_PDIC(selectfileadd, "_WW_" & deltabig.ToString("000") & "(" & (lk2 - belowbackword + 2).ToString() & ")",
                                                 linelow(lk2 + 1) - linelow(0) * 0.5,
                                                 pdic_up * 缩比,
                                                 width_1(lk2 + 1) + (linelow(0) * 0.5) - 1,
                                                  (pdic_down - pdic_up - 1) * 缩比)
-                                        myfile.Write(selectfileadd & "|" + deltabig.ToString("000") & "|" & dataexcel(deltabig) & "|" & IO.Path.GetFileNameWithoutExtension(aimfile) & "_WW_" + deltabig.ToString("000") & "(" & (lk2 + 2).ToString() & ").png" & vbCrLf)
+                                        myfile.Write(selectfileadd & "|" + deltabig.ToString("000") & "|" & dataexcel(deltabig) & "|" & IO.Path.GetFileNameWithoutExtension(aimfile) & "_WW_" + deltabig.ToString("000") & "(" & (lk2 - belowbackword + 2).ToString() & ").png" & vbCrLf)
                                     Next
                                 End If
 
@@ -399,9 +400,11 @@ Partial Public Class Form1
 
     Private Sub cloneBitmap_PDIC(ByVal picname As String, ByVal i As String, ByVal x As Integer, ByVal y As Integer, ByVal w As Integer, ByVal h As Integer)
 
-        ' The bounds are taken as the PictureBox size times 缩比. An out-of-range rectangle is only
-        ' listed in _file_err.txt, and the crop below still runs.
+        ' The bounds are taken as the PictureBox size times 缩比. An out-of-range rectangle is
+        ' listed in _file_err.txt and clipped to the right and bottom edges, as cloneBitmap does.
         If x > CInt(PictureBox1.Width * 缩比) Or y > CInt(PictureBox1.Height * 缩比) Or x + w > CInt(PictureBox1.Width * 缩比) Or y + h > CInt(PictureBox1.Height * 缩比) Then
+            w = Math.Min(w, CInt(PictureBox1.Width * 缩比) - x)
+            h = Math.Min(h, CInt(PictureBox1.Height * 缩比) - y)
             Dim streamwrite = My.Computer.FileSystem.OpenTextFileWriter(root & "\QT\_file_err.txt", True, utf8WithoutBom)
             streamwrite.Write(Path.GetFileNameWithoutExtension(root & picname) + i + ".png" & vbCrLf)
             streamwrite.Close()

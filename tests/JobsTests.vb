@@ -78,6 +78,13 @@ Public Class JobsTests
                 Assert.Equal({42, 422}, f.LX)
                 f.ListBox3.SelectedIndex = 2
                 Assert.Equal({"非图片"}, Messages)
+                Using page As New Bitmap(root & "p001.png"), g = Graphics.FromImage(page)
+                    g.FillRectangle(Brushes.Gray, 100, 300, 600, 100)
+                    page.Save(root & "p004.png")
+                End Using
+                Calls(f, "OpenFile", root)
+                f.ListBox3.SelectedIndex = 3
+                Assert.InRange(f.LX(1), 410, 425)
             End Sub)
     End Sub
 
@@ -105,7 +112,7 @@ Public Class JobsTests
 
     <Fact>
     Public Sub J04_Auto_marking_puts_a_marker_above_each_headword_of_each_column()
-        Dim root = MakeBook("p001.png")
+        Dim root = MakeBook("p001.png", "p002.png")
         Run(Sub(f)
                 Marked(f, root)
                 Dim m = Markers(f)
@@ -115,6 +122,13 @@ Public Class JobsTests
                     Assert.InRange(m(i).Top, 40 + (i Mod 4) * 58, 48 + (i Mod 4) * 58)
                 Next
                 Assert.Equal(24, f.PictureBox1.Controls.Count)
+                f.CheckBox_M.Checked = True
+                f.NumericUpDown5.Value = 40
+                f.NumericUpDown3.Value = 400
+                f.ListBox3.SelectedIndex = 1
+                f.智能画线ToolStripMenuItem.PerformClick()
+                Assert.Equal(4, Markers(f).Count)
+                Assert.Single(Messages)
             End Sub)
     End Sub
 
@@ -153,6 +167,18 @@ Public Class JobsTests
                 Assert.Equal("p001|P_01|1|p001|", f.PictureBox1.Controls("p001_POLYGON_#1").Text)
                 f.另存ToolStripMenuItem.PerformClick()
                 Assert.Equal("1" & vbTab & "p001|P_01|1|p001|" & vbTab & "|100,100|200,100|200,180" & vbCrLf, File.ReadAllText(root & "p001.PPP"))
+                For Each p In {New Point(300, 300), New Point(400, 300), New Point(400, 380)}
+                    Click(f, MouseButtons.Left, p.X, p.Y)
+                Next
+                Click(f, MouseButtons.Right, 350, 350)
+                Dim second = f.PictureBox1.Controls("p001_POLYGON_#2")
+                Raise(f.PictureBox1.Controls("p001_POLYGON_#1"), "OnKeyDown", New KeyEventArgs(Keys.Oemtilde))
+                f.另存ToolStripMenuItem.PerformClick()
+                Assert.Equal("1" & vbTab & "p001|P_02|1|p001|" & vbTab & "|300,300|400,300|400,380" & vbCrLf, File.ReadAllText(root & "p001.PPP"))
+                Raise(second, "OnKeyDown", New KeyEventArgs(Keys.Oemtilde))
+                f.另存ToolStripMenuItem.PerformClick()
+                Assert.Equal("", File.ReadAllText(root & "p001.PPP"))
+                Assert.Empty(Messages)
             End Sub)
     End Sub
 
@@ -197,6 +223,8 @@ Public Class JobsTests
                     Dim r = p.RectangleToClient(box.Parent.RectangleToScreen(box.Bounds))
                     Assert.True(p.ClientRectangle.Contains(r), $"{i}: {r}")
                 Next
+                Raise(m(2), "OnKeyDown", New KeyEventArgs(Keys.PageDown))
+                Assert.Equal(1, f.ListBox3.SelectedIndex)
                 Raise(m(2), "OnKeyDown", New KeyEventArgs(Keys.PageDown))
                 Assert.Equal(1, f.ListBox3.SelectedIndex)
             End Sub)
@@ -271,17 +299,22 @@ Public Class JobsTests
         Dim root = MakeBook("p001.png")
         Run(Sub(f)
                 Marked(f, root)
+                Click(f, MouseButtons.Left, 100, 590)
                 f.词条单行切图ToolStripMenuItem.PerformClick()
-                Assert.Equal(Enumerable.Range(0, 8).Select(Function(i) "p001_" & i.ToString("000") & ".png"), File.ReadAllLines(root & "QT/PSW/p001.PSWords"))
-                Using cut As New Bitmap(root & "QT/PSW/p001_SW_007.png")
+                Assert.Equal(Enumerable.Range(0, 9).Select(Function(i) "p001_SW_" & i.ToString("000") & ".png"), File.ReadAllLines(root & "QT/PSW/p001.PSWords"))
+                Using cut As New Bitmap(root & "QT/PSW/p001_SW_008.png"), low As New Bitmap(root & "QT/PSW/p001_SW_004.png")
                     Assert.Equal(New Size(341, 32), cut.Size)
+                    Assert.Equal(New Size(341, 13), low.Size)
                 End Using
+                f.导出文本ToolStripMenuItem.PerformClick()
+                Assert.Equal(9, File.ReadAllLines(root & "QT/p001.OCRed").Length)
             End Sub)
     End Sub
 
     <Fact>
     Public Sub J12_Whole_entry_cuts_follow_the_pdic_of_each_page_in_the_range()
-        Dim root = MakeBook("p001.png", "p002.png")
+        Dim root = MakeBook("p001.png", "p002.png", "p003.png")
+        File.WriteAllText(root & "QT/_SpecialPages.txt", "p001" & vbTab & vbTab & "650")
         Run(Sub(f)
                 Marked(f, root, 1)
                 f.另存ToolStripMenuItem.PerformClick()
@@ -299,6 +332,21 @@ Public Class JobsTests
                 Next
                 Using cut As New Bitmap(root & "QT/PWW/p001_WW_000(1).png")
                     Assert.Equal(New Size(380, 59), cut.Size)
+                End Using
+
+                ' Four columns; the entry of column 1 runs on through the whole of column 2.
+                WriteCrLf(root & "p003.pdic", {"a#20#100#2.5#12.5#p003#p002#@", "b#220#100#27.5#12.5#p003#p002#@", "c#620#100#77.5#12.5#p003#p002#@"})
+                f.CheckBox_M.Checked = True
+                f.NumericUpDown1.Value = 4
+                f.NumericUpDown3.Value = 180
+                f.NumericUpDown2.Value = 20
+                f.NumericUpDown6.Value = 20
+                f.ListBox3.SelectedIndex = 2
+                f.TextBox2.Text = ""
+                f.词条整体切图ToolStripMenuItem.PerformClick()
+                Assert.Equal({"(2)", "(3)", "(1)"}, File.ReadAllLines(root & "QT/PWW/p003.PWWords").Where(Function(l) l.Contains("|001|")).Select(Function(l) l.Substring(l.Length - 7, 3)))
+                Using cut As New Bitmap(root & "QT/PWW/p003_WW_001(2).png")
+                    Assert.Equal(New Size(199, 559), cut.Size)
                 End Using
             End Sub)
     End Sub
@@ -414,10 +462,11 @@ Public Class JobsTests
         Dim root = MakeBook("p001.png", "p002.png", "p003.png")
         Run(Sub(f)
                 Marked(f, root, 1)
+                Markers(f)(0).Text = "a"
                 f.另存ToolStripMenuItem.PerformClick()
                 Dim drawn = File.ReadAllLines(root & "p002.pdic")
                 File.Copy(root & "p002.pdic", root & "p001.pdic")
-                f.ListBox3.SelectedIndex = 2
+                f.ListBox3.SelectedIndex = 0
                 WriteCrLf(root & "_WordsOfPages.txt", Enumerable.Range(1, 16).Select(Function(i) "w" & i))
                 f.TextBox2.Text = "p001"
                 f.TextBox3.Text = "p002"
@@ -425,12 +474,19 @@ Public Class JobsTests
                 Assert.Equal("本操作会替代所选范围内页面的所有词条! 是否继续?", Messages(0))
                 Assert.StartsWith("选定范围内页面: p001.png 至 p002.png", Messages(1))
                 Assert.Equal("w9" & drawn(0).Substring(drawn(0).IndexOf("#")), File.ReadAllLines(root & "p002.pdic")(0))
+                Assert.StartsWith("w1#42#", File.ReadAllLines(root & "p001.pdic")(0))
                 Assert.Equal(8, File.ReadAllLines(root & "p001.pdic").Length)
+                ' Twelve words for sixteen lines: the last four lines are left without a word.
+                WriteCrLf(root & "_WordsOfPages.txt", Enumerable.Range(1, 12).Select(Function(i) "w" & i))
+                f.Button2.PerformClick()
+                Assert.Equal(drawn.Skip(4).Select(Function(l) l.Substring(l.IndexOf("#"))), File.ReadAllLines(root & "p002.pdic").Skip(4))
 
                 f.CheckBox4.Checked = True
                 f.CheckBox_NoDraw.Checked = True
                 WriteCrLf(root & "_WordsOfPages.txt", drawn.Take(3).Select(Function(l) "new" & l.Replace("#p002#p001#", "#p001#@#")).Concat(drawn.Skip(3)))
+                f.TextBox3.Text = "p003"
                 f.Button2.PerformClick()
+                Assert.Contains("本页面无.pdic文件, 请先画线!" & vbNewLine & "p003.png", Messages)
                 Assert.Equal(3, File.ReadAllLines(root & "p001.pdic").Length)
                 Assert.Equal(5, File.ReadAllLines(root & "p002.pdic").Length)
 
