@@ -70,13 +70,13 @@ Partial Public Class Form1
                         起始x(0) = w
                         v = 0
                         ' GoTo leaves both loops at the first match.
-                        GoTo pans
+                        GoTo found_start_x
                     End If
                 Next
 
             Next
 
-pans:
+found_start_x:
             If CheckBox1.CheckState = CheckState.Checked Then MsgBox("起始x0:" & 起始x(0).ToString)
 
             v = 0
@@ -102,7 +102,7 @@ pans:
                             LX(0) = 起始x(0)
                         End If
 
-                        GoTo paneer
+                        GoTo found_line_0
 
                     End If
                 Next
@@ -110,7 +110,7 @@ pans:
                 v = 0
             Next
 
-paneer:
+found_line_0:
             If CheckBox1.CheckState = CheckState.Checked Then MsgBox("起始x0:" & 起始x(0).ToString)
 
             v = 0
@@ -141,7 +141,7 @@ paneer:
                                 左下x(0) = w
                                 左下y(0) = y
                             End If
-                            GoTo pansr
+                            GoTo found_bottom_0
                         End If
                     Next
 
@@ -149,7 +149,7 @@ paneer:
 
                 Next
 
-pansr:
+found_bottom_0:
 
                 v = 0
 
@@ -209,13 +209,13 @@ pansr:
                                 If CheckBox1.CheckState = CheckState.Checked Then MsgBox("LX" & (LN - 1).ToString & ":" & LX(LN - 1).ToString & (vbCrLf) & "中隔" & (LN - 2).ToString & ":" & 中隔(LN - 2).ToString)
 
 
-                                GoTo q10
+                                GoTo found_line
                             End If
                         End If
                         v = 0
                     Next
 
-q10:
+found_line:
                     v = 0
 
                     If CheckBox1.CheckState = CheckState.Checked Then MsgBox("xr:" & xr.ToString)
@@ -241,7 +241,7 @@ q10:
                                 左下y(LN - 1) = y
                                 If CheckBox1.CheckState = CheckState.Checked Then MsgBox("左下x(LN-1):" & 左下x(LN - 1).ToString & vbCrLf & "左下y(LN-1):" & 左下y(LN - 1).ToString)
 
-                                GoTo se10
+                                GoTo found_bottom
 
                             End If
 
@@ -250,7 +250,7 @@ q10:
                         v = 0
                     Next
 
-se10:
+found_bottom:
                     v = 0
 
                 Next
@@ -379,8 +379,8 @@ se10:
                                     For NOEND = 1 To NumericUpDown19.Value
                                         v = 0
                                         For FFF As Integer = 1 To (栏宽(unit) / 向右 * (0.98))
-                                            Dim NZOPT As Color = pbox.GetPixel(LS1 + FFF, LS0 - LS4 - NOEND)
-                                            v = v + NZOPT.R + NZOPT.G + NZOPT.B
+                                            Dim npixel As Color = pbox.GetPixel(LS1 + FFF, LS0 - LS4 - NOEND)
+                                            v = v + npixel.R + npixel.G + npixel.B
                                         Next FFF
                                         If CInt(v / (255 * 3 * CInt(栏宽(unit) / 向右 * (0.98))) * 1000) >= NumericUpDown17.Value Then
                                             NUM_FF = NUM_FF + 1
@@ -400,7 +400,7 @@ se10:
 
                                 IYY = IYY + 1
                                 A_BLT = True
-                                ' Exit For keeps LS4 at the marker row for the jump at CCY.
+                                ' Exit For keeps LS4 at the marker row for the jump at past_line.
                                 Exit For
 nextLS4:
                             Next LS4
@@ -440,7 +440,7 @@ nextLS4:
 
                                                     If CInt(v / (255 * 3 * CInt(栏宽(unit) / 向右 * (0.98))) * 1000) < NumericUpDown21.Value Or CInt(v / (255 * 3 * CInt(栏宽(unit) / 向右 * (0.98))) * 1000) + 50 < LS_YOU Then
                                                         DrawPB(IYY, "", LX(unit), LS0 - LS6 + NumericUpDown19.Value, 栏宽_标, NumericUpDown12.Value)
-                                                        GoTo CX
+                                                        GoTo marker_drawn
                                                     End If
                                                 Next LS6
                                             Else
@@ -448,17 +448,17 @@ nextLS4:
                                                 DrawPB(IYY, "", LX(unit), LS0 - LS4, 栏宽_标, NumericUpDown12.Value)
 
                                             End If
-CX:
+marker_drawn:
                                             A_BLT = False
                                             IYY = IYY + 1
-                                            GoTo CCY
+                                            GoTo past_line
                                         End If
                                     Next LS4
                                 Next LS_YOU
                             End If
 
 
-CCY:
+past_line:
                             ' Jump past the text line just found: resume at the marker row plus
                             ' NumericUpDown18 line heights, and the Step 2 adds two more. E.g.
                             ' LS0=300, LS4=4, 行高=40, factor 0.5 gives 316, then 318.
@@ -469,13 +469,13 @@ CCY:
                                 误差(unit) = 斜率(unit) * (LS0)
                             End If
 
-                            GoTo qxc
+                            GoTo next_row
 
                         End If
 
                     Next LS1
 
-qxc:
+next_row:
                 Next LS0
 
 
