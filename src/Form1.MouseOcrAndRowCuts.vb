@@ -87,24 +87,24 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Sub Dove(ByVal xx)
+    Sub Find_Column(ByVal xx)
         For i = 0 To LS - 1
             ' LX must hold LS column lines in ascending order. A point left of LX(0) goes to
             ' column 0, and one at or past the last line goes to the last column. For example,
-            ' with LX {100, 600}, xx 350 gives XXX 100.
+            ' with LX {100, 600}, xx 350 gives Column_X 100.
             If xx >= LX(LS - 1) Then
-                XXX = LX(LS - 1)
-                LLL = 栏宽(LS - 1)
+                Column_X = LX(LS - 1)
+                Column_W = 栏宽(LS - 1)
                 Exit For
             ElseIf xx < LX(i + 1) Then
-                XXX = LX(i)
-                LLL = 栏宽(i)
+                Column_X = LX(i)
+                Column_W = 栏宽(i)
                 Exit For
             End If
         Next
     End Sub
 
-    Sub Dove_M(ByVal xx)
+    Sub Find_Column_M(ByVal xx)
         Dim i As Integer
         起始x(0) = Convert.ToInt32(NumericUpDown6.Value)
         For i = 1 To LS - 1
@@ -130,9 +130,9 @@ Partial Public Class Form1
             If CheckBox_illustration.CheckState = CheckState.Unchecked Then
                 xx = e.X
                 yy = e.Y
-                Dove(xx)
+                Find_Column(xx)
                 If e.Button = MouseButtons.Left Then
-                    DrawPB(PictureBox1.Controls.Count / 3 + 1, "", XXX, yy, LLL, Convert.ToInt32(NumericUpDown12.Value))
+                    DrawPB(PictureBox1.Controls.Count / 3 + 1, "", Column_X, yy, Column_W, Convert.ToInt32(NumericUpDown12.Value))
                 ElseIf e.Button = MouseButtons.Right Then
                     ' With "DELETE" in TextBox1, a right click only moves to the next page in the
                     ' list.
@@ -141,9 +141,9 @@ Partial Public Class Form1
                         Exit Sub
                     Else
                         DRAW_COORDS()
-                        ' Dove_M reads NumericUpDown6 before it is overwritten below, so the
+                        ' Find_Column_M reads NumericUpDown6 before it is overwritten below, so the
                         ' column index comes from the preset grid, not the click.
-                        Dove_M(xx)
+                        Find_Column_M(xx)
                         Dim X02, X06 As Decimal
                         X02 = NumericUpDown5.Value
                         X06 = NumericUpDown6.Value

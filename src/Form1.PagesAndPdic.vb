@@ -119,8 +119,8 @@ Partial Public Class Form1
                 End If
 
                 If PY(i + 1) - LN_START0 * 缩比 > 行高 * 缩比 Then
-                    Dove(PX(i + 1))
-                    cloneBitmap(1, "_WW_" & i.ToString("000") & "(2)", PX(i + 1), LN_START0 * 缩比, (LLL + LX(0) * 0.5) * 缩比 - 1, PY(i + 1) - (LN_START0 - NumericUpDown9.Value) * 缩比)
+                    Find_Column(PX(i + 1))
+                    cloneBitmap(1, "_WW_" & i.ToString("000") & "(2)", PX(i + 1), LN_START0 * 缩比, (Column_W + LX(0) * 0.5) * 缩比 - 1, PY(i + 1) - (LN_START0 - NumericUpDown9.Value) * 缩比)
                     ftd.Write(nfile_noExt & "|" & i.ToString("000") & "|" & PPW(i) & "|" & nfile_noExt & "_WW_" & i.ToString("000") & "(2).png" & vbCrLf)
                     Me.Text = nfile_noExt & "|" & i.ToString("000") & "|" & PPW(i) & "|" & nfile_noExt & "_WW_" & i.ToString("000") & "(2).png" & vbCrLf
                 End If
@@ -128,8 +128,8 @@ Partial Public Class Form1
                 H(i) = PY(i + 1) - PY(i)
             End If
             Me.Text = nfile_noExt & "|" & i.ToString("000") & "|" & PPW(i) & "|" & nfile_noExt & "_WW_" & i.ToString("000") & "(1).png" & vbCrLf
-            Dove(PX(i))
-            cloneBitmap(1, "_WW_" & i.ToString("000") & "(1)", PX(i), PY(i), (LLL + LX(0) * 0.5) * 缩比 - 1, H(i) - 1)
+            Find_Column(PX(i))
+            cloneBitmap(1, "_WW_" & i.ToString("000") & "(1)", PX(i), PY(i), (Column_W + LX(0) * 0.5) * 缩比 - 1, H(i) - 1)
             ftd.Write(nfile_noExt & "|" & i.ToString("000") & "|" & PPW(i) & "|" & nfile_noExt & "_WW_" & i.ToString("000") & "(1).png" & vbCrLf)
             Me.Text = "导出单词整体切图中..." & (i + 1).ToString & "/" & n_sum.ToString
         Next
@@ -325,13 +325,13 @@ Partial Public Class Form1
             Dim S(PictureBox1.Controls.Count / 3 - 1) As String
             For j As Integer = PictureBox1.Controls.Count - 1 To 0 Step -1
                 If TypeOf PictureBox1.Controls(j) Is TextBox Then
-                    Dove(PictureBox1.Controls(j).Location.X)
+                    Find_Column(PictureBox1.Controls(j).Location.X)
                     ' When checked, words are cleared on screen and saved empty.
                     If Me.CheckBox4.CheckState = CheckState.Checked Then PictureBox1.Controls(j).Text = ""
                     ' The key starts with zero-padded source X then Y, so the plain string sort at
                     ' Array.Sort orders entries by X, then by Y. This holds only while both values
                     ' stay between 0 and 99999.
-                    S(i) = Fix(XXX * 缩比).ToString("00000") & "#" & Fix(PictureBox1.Controls(j).Location.Y * 缩比).ToString("00000") & "#" & (Fix(Fix(XXX) / w * 10000) / 100).ToString & "#" & (Fix(PictureBox1.Controls(j).Location.Y / w * 10000) / 100).ToString & "#" & fileName0 & "#" & FP & "#" & FN & "#" & PictureBox1.Controls(j).Text
+                    S(i) = Fix(Column_X * 缩比).ToString("00000") & "#" & Fix(PictureBox1.Controls(j).Location.Y * 缩比).ToString("00000") & "#" & (Fix(Column_X / w * 10000) / 100).ToString & "#" & (Fix(PictureBox1.Controls(j).Location.Y / w * 10000) / 100).ToString & "#" & fileName0 & "#" & FP & "#" & FN & "#" & PictureBox1.Controls(j).Text
                     i += 1
                 End If
             Next

@@ -73,7 +73,7 @@ Partial Public Class Form1
     Public line_Replace As New List(Of String)
     Dim xx, yy As Integer
 
-    Dim XXX, LLL As Integer
+    Dim Column_X, Column_W As Integer
 
     Public nfile As String = "", nfile_noExt As String = ""
     ''' <summary>
