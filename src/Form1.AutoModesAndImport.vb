@@ -60,7 +60,7 @@ Partial Public Class Form1
             End If
         Next
     End Sub
-    Private Sub 清除画线ToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles 清除画线ToolStripMenuItem.Click
+    Private Sub 清除画线ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 清除画线ToolStripMenuItem.Click
         RemoveDrawn(0, 0, LS - 1)
     End Sub
 
@@ -159,7 +159,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-  Private Sub 检校单词ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 校对ToolStripMenuItem.Click
+  Private Sub 校对ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 校对ToolStripMenuItem.Click
     Form2.Show()
   End Sub
 

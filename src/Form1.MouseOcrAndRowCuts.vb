@@ -409,7 +409,7 @@ Partial Public Class Form1
         LoadTextOcred()
     End Sub
 
-    Private Sub 词条所在行切图ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 词条单行切图ToolStripMenuItem.Click
+    Private Sub 词条单行切图ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 词条单行切图ToolStripMenuItem.Click
         Split_OCR(1)
     End Sub
 
