@@ -9,7 +9,7 @@ Partial Public Class Form1
         ' after removal, so the view stays where it was.
         Dim former_VS = SplitContainer2.Panel2.VerticalScroll.Value
 
-        If e.KeyValue = "192" Then '按`键时消除所在文本框.
+        If e.KeyCode = Keys.Oemtilde Then '按`键时消除所在文本框.
             ' The loop runs backwards so removing a control does not shift controls not yet visited.
             ' Exit For stops at the first match, so one key press removes one bar.
             For nn As Integer = PictureBox1.Controls.Count - 1 To 0 Step -1 '将画线去除.
@@ -51,20 +51,19 @@ Partial Public Class Form1
             sender.Dispose()
             SplitContainer2.Panel2.VerticalScroll.Value = former_VS
             If CheckBox_illustration.CheckState = CheckState.Unchecked Then Save_Pdic() 'PPT模式不需要Save.
-        ElseIf (e.KeyValue = 13) Or (e.KeyValue = 40) Then
-            ' Key 13 is Enter and key 40 is Down arrow. Both move focus to the next control, and
-            ' Up arrow moves back one. Focus moves as the Tab key moves it: SendKeys does not
-            ' reach the controls under Mono.
+        ElseIf (e.KeyCode = Keys.Enter) Or (e.KeyCode = Keys.Down) Then
+            ' Enter and Down move focus to the next control, and Up moves back one. Focus moves as
+            ' the Tab key moves it: SendKeys does not reach the controls under Mono.
             SelectNextControl(sender, True, True, True, True)
-        ElseIf e.KeyValue = 38 Then
+        ElseIf e.KeyCode = Keys.Up Then
             SelectNextControl(sender, False, True, True, True)
-        ElseIf e.KeyValue = 33 Then
+        ElseIf e.KeyCode = Keys.PageUp Then
             ' Page Up moves focus back five controls. Page Down moves to the next ListBox3 item, if
             ' there is one.
             For k As Integer = 1 To 5
                 SelectNextControl(SplitContainer2.ActiveControl, False, True, True, True)
             Next
-        ElseIf e.KeyValue = 34 Then
+        ElseIf e.KeyCode = Keys.PageDown Then
             If ListBox3.SelectedIndex < ListBox3.Items.Count - 1 Then ListBox3.SelectedIndex += 1
         End If
     End Sub
