@@ -318,8 +318,6 @@ found_bottom:
             SplitContainer2.Panel2.VerticalScroll.Value = 0
 
 
-            Dim mypen1 As Pen = New Pen(Color.Blue, NumericUpDown12.Value)
-
             Dim IYY As Integer
             Dim LS4 As Integer
 
@@ -482,14 +480,13 @@ next_row:
             Next
 
 
-            Me.Text = "已经画好 " & nfile_noExt & " ： " & CInt(PictureBox1.Controls.Count.ToString / 3).ToString
+            Me.Text = "已经画好 " & nfile_noExt & " ： " & CInt(PictureBox1.Controls.Count / 3).ToString
             ' The bitmap now belongs to the picture box, so it is not disposed here; the one it
             ' replaces is.
             If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
             PictureBox1.Image = pbox
             PictureBox1.Refresh()
             g.Dispose()
-            mypen1.Dispose()
 
             nbit.Dispose()
             thumb_img.Dispose()

@@ -20,7 +20,7 @@ Partial Public Class Form1
                         ' 101 with 缩比 = 2.5 gives 252.
                         l_ns = l_ns + "|" + Fix(pt.X * 缩比).ToString + "," + Fix(pt.Y * 缩比).ToString
                     Next
-                    l_ns = CStr(LineNr1.ToString + vbTab + c.text + vbTab + l_ns + vbNewLine)
+                    l_ns = LineNr1.ToString + vbTab + c.text + vbTab + l_ns + vbNewLine
                     file_W.Write(l_ns)
                     l_ns = ""
                 End If

@@ -158,7 +158,7 @@ Partial Public Class Form1
         ElseIf FindDic(t) Then
             sender.BackColor = Color.FromArgb(179, 253, 221)
         ElseIf t.StartsWith("|") Then
-            sender.BackColor = Color.FromArgb(255, 165, 0)
+            sender.BackColor = Color.Orange
         Else
             sender.BackColor = Color.FromArgb(252, 229, 232)
         End If

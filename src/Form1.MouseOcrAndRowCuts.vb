@@ -37,7 +37,7 @@ Partial Public Class Form1
     End Function
 
     Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
-        Me.Text = e.X.ToString & "," & e.Y.ToString & " | 缩比: " & CStr(缩比).ToString()
+        Me.Text = e.X.ToString & "," & e.Y.ToString & " | 缩比: " & 缩比.ToString()
         If isPic = True Then
             xx = e.X
             yy = e.Y
@@ -69,7 +69,7 @@ Partial Public Class Form1
                     e.Graphics.DrawPolygon(myPen, polygon.ToArray)
                 Next
                 ' draw current polygon
-                If NewPolygon Is Nothing = False Then
+                If NewPolygon IsNot Nothing Then
                     ' A polyline needs two points. The dashed segment runs from the last vertex to
                     ' the cursor.
                     If NewPolygon.Count > 1 Then e.Graphics.DrawLines(Pens.Green, NewPolygon.ToArray)
@@ -159,7 +159,7 @@ Partial Public Class Form1
                 End If
                 isDraw = True
             Else
-                If NewPolygon Is Nothing = False Then
+                If NewPolygon IsNot Nothing Then
                     If e.Button = MouseButtons.Right Then
                         ' A right click keeps the outline, and gives it its box, only if it has
                         ' at least two points. NewPolygon is cleared either way.
