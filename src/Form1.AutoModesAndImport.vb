@@ -34,12 +34,7 @@ Partial Public Class Form1
         NoVisibility()
     End Sub
     Private Sub NoVisibility()
-        Dim NodeVisibility As Boolean = True
-        If CheckBox_NoShow.CheckState = CheckState.Checked Then
-            NodeVisibility = False
-        Else
-            NodeVisibility = True
-        End If
+        Dim NodeVisibility As Boolean = CheckBox_NoShow.CheckState <> CheckState.Checked
         ' Walking backwards keeps each index valid while controls are visited by position.
         For k = PictureBox1.Controls.Count - 1 To 0 Step -1
             If TypeOf PictureBox1.Controls(k) Is TextBox Then
@@ -83,10 +78,7 @@ Partial Public Class Form1
             CheckBox_Auto_Split.CheckState = CheckState.Unchecked
             If PictureBox1.Controls.Count > 0 Then
                 Save_Pdic()
-            Else
             End If
-        Else
-            Exit Sub
         End If
     End Sub
     Private Sub Draw_Auto_Pages()
@@ -112,11 +104,7 @@ Partial Public Class Form1
                     Draw_Auto(0, LS - 1)
                     Save_Pdic()
                 End If
-
-
             End If
-        Else
-            Exit Sub
         End If
     End Sub
     Private Sub OCR_Auto_Pages()
@@ -135,8 +123,6 @@ Partial Public Class Form1
                 OCR_to_TB_Page()
                 Save_Pdic()
             End If
-        Else
-            Exit Sub
         End If
     End Sub
     Private Sub Split_Auto_Pages()
@@ -154,8 +140,6 @@ Partial Public Class Form1
                 NoVisibility()
                 split_WHOLE_from_PDIC_FOR()
             End If
-        Else
-            Exit Sub
         End If
     End Sub
 
@@ -208,15 +192,9 @@ Partial Public Class Form1
     End If
   End Sub
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim LeiXin_split As Integer
         ' TextBox1 doubles as a command word: "START", "TOP" and "RIGHT" pick the branches below,
         ' and anything else imports words.
         If CheckBox4.CheckState = CheckState.Checked AndAlso CheckBox_NoDraw.CheckState = CheckState.Checked AndAlso TextBox1.Text = "START" Then
-            LeiXin_split = 1
-        Else
-            LeiXin_split = 0
-        End If
-        If LeiXin_split <> 0 Then
             split_WHOLE_from_PDIC_FOR()
         ElseIf TextBox1.Text = "TOP" Then
             Dim file_TOP As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(root + "_PIC_LINE_PX_DATA.txt", False, utf8WithoutBom)
@@ -289,13 +267,7 @@ Partial Public Class Form1
             Next
             file_right.Close()
         Else
-            Dim CreateNewPdic As Integer
             If CheckBox4.CheckState = CheckState.Checked AndAlso CheckBox_NoDraw.CheckState = CheckState.Checked Then
-                CreateNewPdic = 1
-            Else
-                CreateNewPdic = 0
-            End If
-            If CreateNewPdic <> 0 Then
                 CreatePdicfromEXT()
 
             Else
@@ -312,8 +284,7 @@ Partial Public Class Form1
                             Exit Sub
                         ElseIf R = DialogResult.Yes Then
                             Dim fpath As String = root + "_WordsOfPages.txt"
-                            Dim File_Exists As Boolean = My.Computer.FileSystem.FileExists(fpath)
-                            If File_Exists = True Then
+                            If My.Computer.FileSystem.FileExists(fpath) Then
                                 Dim file_R As TextReader = File.OpenText(fpath)
                                 Dim gz3() As String = Split(file_R.ReadToEnd, vbNewLine)
                                 file_R.Close()
@@ -324,8 +295,7 @@ Partial Public Class Form1
                                 For k = 0 To j - i
                                     Dim pdicpath As String = root + ListBox3.Items(i + k)
                                     Dim fp9 As String = System.IO.Path.GetDirectoryName(pdicpath) & "\" & System.IO.Path.GetFileNameWithoutExtension(pdicpath) & ".pdic"
-                                    Dim pdic_Exists As Boolean = My.Computer.FileSystem.FileExists(fp9)
-                                    If pdic_Exists = True Then
+                                    If My.Computer.FileSystem.FileExists(fp9) Then
                                         ' Pending edits are written before the first .pdic is read
                                         ' back, so the rewrite starts from the latest state. Later
                                         ' saves would put the words on screen back over a page
@@ -400,8 +370,7 @@ Partial Public Class Form1
           Exit Sub
         ElseIf R = DialogResult.Yes Then
           Dim fpath As String = root + "_WordsOfPages.txt"
-          Dim File_Exists As Boolean = My.Computer.FileSystem.FileExists(fpath)
-          If File_Exists = True Then
+          If My.Computer.FileSystem.FileExists(fpath) Then
             Dim file_R As TextReader = File.OpenText(fpath)
             Dim gz3() As String = Split(file_R.ReadToEnd, vbNewLine)
             file_R.Close()
@@ -437,7 +406,6 @@ Partial Public Class Form1
                   End If
                 Next
                 file_W99.Close()
-              Else
               End If
             Next
             MessageBox.Show("选定范围内页面: " + ListBox3.Items(i) + " 至 " + ListBox3.Items(j) + vbNewLine + "词条已全部导入, 共计: " + gz3.Count.ToString + vbNewLine + "请重新点击页面查看")
