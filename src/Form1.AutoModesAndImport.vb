@@ -286,7 +286,7 @@ Partial Public Class Form1
                             Dim fpath As String = root + "_WordsOfPages.txt"
                             If My.Computer.FileSystem.FileExists(fpath) Then
                                 Dim file_R As TextReader = File.OpenText(fpath)
-                                Dim gz3() As String = Split(file_R.ReadToEnd, vbNewLine)
+                                Dim words_lines() As String = Split(file_R.ReadToEnd, vbNewLine)
                                 file_R.Close()
                                 Dim G As Integer = 0
                                 Dim G_T As Integer = 0
@@ -294,35 +294,35 @@ Partial Public Class Form1
                                 ' the first word for the current page.
                                 For k = 0 To j - i
                                     Dim pdicpath As String = root + ListBox3.Items(i + k)
-                                    Dim fp9 As String = System.IO.Path.GetDirectoryName(pdicpath) & "\" & System.IO.Path.GetFileNameWithoutExtension(pdicpath) & ".pdic"
-                                    If My.Computer.FileSystem.FileExists(fp9) Then
+                                    Dim pdic_file As String = System.IO.Path.GetDirectoryName(pdicpath) & "\" & System.IO.Path.GetFileNameWithoutExtension(pdicpath) & ".pdic"
+                                    If My.Computer.FileSystem.FileExists(pdic_file) Then
                                         ' Pending edits are written before the first .pdic is read
                                         ' back, so the rewrite starts from the latest state. Later
                                         ' saves would put the words on screen back over a page
                                         ' already done.
                                         If k = 0 Then Save_Pdic()
-                                        Dim file_R9 As TextReader = File.OpenText(fp9)
-                                        Dim gz5() As String = Split(file_R9.ReadToEnd, vbNewLine)
-                                        file_R9.Close()
-                                        Dim file_W9 As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(fp9, False, utf8WithoutBom)
-                                        For n As Integer = 0 To gz5.Count - 1
-                                            If gz5(n) <> "" Then
-                                                Dim a_l = gz5(n).IndexOf("#")
+                                        Dim pdic_R As TextReader = File.OpenText(pdic_file)
+                                        Dim pdic_lines() As String = Split(pdic_R.ReadToEnd, vbNewLine)
+                                        pdic_R.Close()
+                                        Dim pdic_W As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(pdic_file, False, utf8WithoutBom)
+                                        For n As Integer = 0 To pdic_lines.Count - 1
+                                            If pdic_lines(n) <> "" Then
+                                                Dim a_l = pdic_lines(n).IndexOf("#")
                                                 ' Any text before the first "#" is treated as an old
                                                 ' word and dropped. When "#" is at index 0, the line
                                                 ' is kept whole.
                                                 If a_l > 0 Then
-                                                    gz5(n) = gz5(n).Substring(a_l, gz5(n).Length - a_l)
+                                                    pdic_lines(n) = pdic_lines(n).Substring(a_l, pdic_lines(n).Length - a_l)
                                                 End If
                                                 ' With CheckBox4 checked, only the remainder is
                                                 ' written, so the range ends up without words.
                                                 If CheckBox4.CheckState = CheckState.Checked Then
-                                                    file_W9.Write("" + gz5(n) + vbNewLine)
+                                                    pdic_W.Write("" + pdic_lines(n) + vbNewLine)
                                                 Else
                                                     ' Words are paired by line position: word G + n goes
                                                     ' onto .pdic line n. Lines past the end of the word
                                                     ' list are written without a word.
-                                                    file_W9.Write(If(G + n < gz3.Count, gz3(G + n), "") + gz5(n) + vbNewLine)
+                                                    pdic_W.Write(If(G + n < words_lines.Count, words_lines(G + n), "") + pdic_lines(n) + vbNewLine)
                                                 End If
                                             End If
                                         Next
@@ -330,12 +330,12 @@ Partial Public Class Form1
                                             Save_Pdic()
                                         End If
 
-                                        file_W9.Close()
+                                        pdic_W.Close()
                                         ' Split on a file ending in a newline leaves one empty
                                         ' trailing element. Example: a 3-line .pdic gives Count 4,
                                         ' and G moves on by 3.
-                                        G_T += gz5.Count - 1
-                                        G += gz5.Count - 1
+                                        G_T += pdic_lines.Count - 1
+                                        G += pdic_lines.Count - 1
                                     Else
                                         ' A page with no .pdic does not advance G, so its words
                                         ' are not skipped over.
@@ -372,32 +372,32 @@ Partial Public Class Form1
           Dim fpath As String = root + "_WordsOfPages.txt"
           If My.Computer.FileSystem.FileExists(fpath) Then
             Dim file_R As TextReader = File.OpenText(fpath)
-            Dim gz3() As String = Split(file_R.ReadToEnd, vbNewLine)
+            Dim words_lines() As String = Split(file_R.ReadToEnd, vbNewLine)
             file_R.Close()
             Dim G As Integer = 0
             For k = 0 To j - i
               Dim pdicpath As String = root + ListBox3.Items(i + k)
-              Dim fp99 As String = System.IO.Path.GetDirectoryName(pdicpath) & "\" & System.IO.Path.GetFileNameWithoutExtension(pdicpath) & ".pdic"
-              If Not My.Computer.FileSystem.FileExists(fp99) Then
+              Dim pdic_file As String = System.IO.Path.GetDirectoryName(pdicpath) & "\" & System.IO.Path.GetFileNameWithoutExtension(pdicpath) & ".pdic"
+              If Not My.Computer.FileSystem.FileExists(pdic_file) Then
                 MessageBox.Show("本页面无.pdic文件, 请先画线!" + vbNewLine & ListBox3.Items(i + k))
                 Continue For
               End If
-              Dim file_R9 As TextReader = File.OpenText(fp99)
-              Dim gz5() As String = Split(file_R9.ReadToEnd, vbNewLine)
-              file_R9.Close()
+              Dim pdic_R As TextReader = File.OpenText(pdic_file)
+              Dim pdic_lines() As String = Split(pdic_R.ReadToEnd, vbNewLine)
+              pdic_R.Close()
               ' Only a .pdic holding at least one line break is replaced. Other pages are left
               ' alone and do not consume any words.
-              If gz5.Count > 1 Then
-                Dim file_W99 As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(fp99, False, utf8WithoutBom)
-                For n As Integer = G To gz3.Count - 1
-                  If gz3(n) <> "" Then
+              If pdic_lines.Count > 1 Then
+                Dim pdic_W As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(pdic_file, False, utf8WithoutBom)
+                For n As Integer = G To words_lines.Count - 1
+                  If words_lines(n) <> "" Then
                     ' Field 5 of each "#"-separated line decides which page a word belongs to.
                     ' Each line needs at least six fields, and consecutive lines sharing it go to
                     ' the same page; the last line of the file ends its page too.
-                    If n + 1 < gz3.Count AndAlso gz3(n + 1) <> "" AndAlso gz3(n).Split("#")(5) = gz3(n + 1).Split("#")(5) Then
-                      file_W99.Write(gz3(n) + vbNewLine)
+                    If n + 1 < words_lines.Count AndAlso words_lines(n + 1) <> "" AndAlso words_lines(n).Split("#")(5) = words_lines(n + 1).Split("#")(5) Then
+                      pdic_W.Write(words_lines(n) + vbNewLine)
                     Else
-                      file_W99.Write(gz3(n) + vbNewLine)
+                      pdic_W.Write(words_lines(n) + vbNewLine)
                       ' The last line of a group is still written, then G points at the next
                       ' page's first line.
                       G = n + 1
@@ -405,10 +405,10 @@ Partial Public Class Form1
                     End If
                   End If
                 Next
-                file_W99.Close()
+                pdic_W.Close()
               End If
             Next
-            MessageBox.Show("选定范围内页面: " + ListBox3.Items(i) + " 至 " + ListBox3.Items(j) + vbNewLine + "词条已全部导入, 共计: " + gz3.Count.ToString + vbNewLine + "请重新点击页面查看")
+            MessageBox.Show("选定范围内页面: " + ListBox3.Items(i) + " 至 " + ListBox3.Items(j) + vbNewLine + "词条已全部导入, 共计: " + words_lines.Count.ToString + vbNewLine + "请重新点击页面查看")
           Else
             MessageBox.Show("不存在单词列表_WordsOfPages.txt!")
           End If

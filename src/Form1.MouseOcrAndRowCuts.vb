@@ -50,7 +50,7 @@ Partial Public Class Form1
         If isPic = True Then
             Dim myPen = New Pen(Color.FromArgb(128, 0, 0, 255), 1)
             myPen.DashPattern = New Single() {2.0F, 2.0F}
-            Dim myBrush_Eng = Color.FromArgb(64, 255, 255, 0)
+            Dim polygon_Color = Color.FromArgb(64, 255, 255, 0)
             e.Graphics.DrawLine(myPen, 0, yy, PictureBox1.Width, yy)
             e.Graphics.DrawLine(myPen, xx, 0, xx, PictureBox1.Height)
 
@@ -63,7 +63,7 @@ Partial Public Class Form1
                 ' draw polygons
                 e.Graphics.SmoothingMode = SmoothingMode.AntiAlias
                 For Each polygon In Polygons
-                    Using polygon_brush = New SolidBrush(myBrush_Eng)
+                    Using polygon_brush = New SolidBrush(polygon_Color)
                         e.Graphics.FillPolygon(polygon_brush, polygon.ToArray)
                     End Using
                     e.Graphics.DrawPolygon(myPen, polygon.ToArray)
@@ -75,9 +75,9 @@ Partial Public Class Form1
                     If NewPolygon.Count > 1 Then e.Graphics.DrawLines(Pens.Green, NewPolygon.ToArray)
                     If NewPolygon.Count > 0 Then
                         ' draw last dash line
-                        Using test_pen = New Pen(Color.Green)
-                            test_pen.DashPattern = New Single() {3, 3}
-                            e.Graphics.DrawLine(test_pen, NewPolygon(NewPolygon.Count - 1), NewPoint)
+                        Using dash_pen = New Pen(Color.Green)
+                            dash_pen.DashPattern = New Single() {3, 3}
+                            e.Graphics.DrawLine(dash_pen, NewPolygon(NewPolygon.Count - 1), NewPoint)
                         End Using
                     End If
                 End If

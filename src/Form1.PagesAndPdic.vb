@@ -251,7 +251,7 @@ Partial Public Class Form1
 
             OpenTetIfExist(now_file)
 
-            If Not txtFileExists1 Then DRAW_COORDS()
+            If Not pdicExists Then DRAW_COORDS()
             NoVisibility()
 
 
@@ -266,8 +266,8 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub OpenTetIfExist(ByVal f As String)
         Dim pdic As String = root & nfile_noExt & ".pdic"
-        txtFileExists1 = File.Exists(pdic)
-        If Not txtFileExists1 Then Exit Sub
+        pdicExists = File.Exists(pdic)
+        If Not pdicExists Then Exit Sub
         DRAW_COORDS()
         Dim lines As New List(Of String)
         Readlines(pdic, lines)

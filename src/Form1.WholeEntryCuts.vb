@@ -35,17 +35,16 @@ Partial Public Class Form1
 
                 Dim selectfileadd As String = ListBox3.Items(begin1 + delta_c)
                 Dim bigaddress = root & selectfileadd
-                Dim picname As String
-                picname = IO.Path.GetDirectoryName(bigaddress) & "\" & IO.Path.GetFileNameWithoutExtension(bigaddress) + ".pdic"
+                Dim aimfile As String
+                aimfile = IO.Path.GetDirectoryName(bigaddress) & "\" & IO.Path.GetFileNameWithoutExtension(bigaddress) + ".pdic"
                 '--pdic+切图框数据+说明txt------------------------------------------
                 'txt文件开始--------------------------------------------------------
 
-                If My.Computer.FileSystem.FileExists(picname) = True Then
+                If My.Computer.FileSystem.FileExists(aimfile) Then
 
                     Dim myfile As IO.StreamWriter
                     Dim pdic_reader As IO.TextReader
 
-                    Dim aimfile = picname
                     Dim aimitem() As String
 
                     '----------------------------------------------------
@@ -412,9 +411,9 @@ Partial Public Class Form1
 
         ' Every crop, including a skipped one, is appended to the log as page, png name, x, y, w
         ' and h. The file is closed at once, so entries survive a later exception.
-        Dim zzz2 = My.Computer.FileSystem.OpenTextFileWriter(root & "\QT\_file_log.txt", True, utf8WithoutBom)
-        zzz2.Write(picname & vbTab & Path.GetFileNameWithoutExtension(root & picname) + i + ".png" + vbTab + x.ToString() + vbTab + y.ToString() + vbTab + w.ToString() + vbTab + h.ToString() + vbCrLf)
-        zzz2.Close()
+        Dim logwrite = My.Computer.FileSystem.OpenTextFileWriter(root & "\QT\_file_log.txt", True, utf8WithoutBom)
+        logwrite.Write(picname & vbTab & Path.GetFileNameWithoutExtension(root & picname) + i + ".png" + vbTab + x.ToString() + vbTab + y.ToString() + vbTab + w.ToString() + vbTab + h.ToString() + vbCrLf)
+        logwrite.Close()
 
         ' With all three boxes checked, only the logs are written and no PNG is produced.
         If CheckBox4.CheckState = CheckState.Checked AndAlso CheckBox_NoDraw.CheckState = CheckState.Checked AndAlso CheckBox_NoShow.CheckState = CheckState.Checked Then

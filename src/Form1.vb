@@ -84,7 +84,7 @@ Partial Public Class Form1
     Public root As String = ""
     Public now_file As String
     Dim isDraw As Boolean = False
-    Dim txtFileExists1 As Boolean = False
+    Dim pdicExists As Boolean = False
     Dim bmp_source As System.Drawing.Bitmap
 
 
