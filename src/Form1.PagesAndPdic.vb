@@ -5,8 +5,6 @@ Imports System.Text
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    '================ FUNCTIONS ==========
-
     Private Sub Split_Whole()
         Dim n_sum, i As Integer
         ' Every headword marker is expected to own three child controls of PictureBox1 (the
@@ -213,7 +211,6 @@ Partial Public Class Form1
         ' --------------
     End Sub
 
-    ' ---- EVENT :: = = = = = = = = = =
     Private Sub ListBox3_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox3.SelectedIndexChanged
         Try
             ' Start 0 and end LS - 1 always reach the whole-page branch, including when LS is 1 or

@@ -108,7 +108,6 @@ Partial Public Class Form1
     Public LX(), 左下x(), 左下y(), 起始x(), 中隔(), 栏宽(), 误差() As Integer
     Public 斜率() As Double
 
-    ' 新增成员
     Private Polygons As New List(Of List(Of Point))
     Private NewPolygon As List(Of Point) = Nothing ' 当前正在绘制的多边形
     Private NewPoint As Point ' 当前鼠标位置
