@@ -231,8 +231,8 @@ Partial Public Class Form1
 
     Private Function OCR(ByVal pic As Bitmap) As String
         On Error Resume Next
-        Dim a = OCR_engine.Process(pic)
-        Dim txt As String = a.GetText()
+        Dim page = OCR_engine.Process(pic)
+        Dim txt As String = page.GetText()
         txt = txt.Replace("'", "").Trim()
         Dim txt_o As String = ""
         If CheckBox_OCR.CheckState = CheckState.Checked Then
@@ -255,9 +255,9 @@ Partial Public Class Form1
                     Dim OCR_engine2 = New Tesseract.TesseractEngine("./tessdata", "eng", Tesseract.EngineMode.TesseractOnly)
                     txt = ""
                     Dim o As String
-                    Dim a2 = OCR_engine2.Process(pic)
-                    txt = a2.GetText().Trim()
-                    a2.Dispose()
+                    Dim page2 = OCR_engine2.Process(pic)
+                    txt = page2.GetText().Trim()
+                    page2.Dispose()
                     OCR_engine2.Dispose()
                     If txt.Split(vbLf)(0).Split(" ").Count > 1 Then
                         txt = txt.Split(vbLf)(0)
@@ -276,7 +276,7 @@ Partial Public Class Form1
         Else
             txt_o = txt
         End If
-        a.Dispose()
+        page.Dispose()
         Return txt_o
     End Function
 

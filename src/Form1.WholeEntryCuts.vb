@@ -427,10 +427,10 @@ Partial Public Class Form1
         newbitmap.MakeTransparent(Color.White)
         Dim format As System.Drawing.Imaging.PixelFormat
         format = newbitmap.PixelFormat
-        Dim cloneBitmap As System.Drawing.Bitmap
-        cloneBitmap = newbitmap.Clone(new_rect, format)
-        cloneBitmap.Save(Path.GetFullPath(root & "\QT\PWW\" & Path.GetFileNameWithoutExtension(root & picname) + i + ".png"), System.Drawing.Imaging.ImageFormat.Png)
-        cloneBitmap.Dispose()
+        Dim cloned As System.Drawing.Bitmap
+        cloned = newbitmap.Clone(new_rect, format)
+        cloned.Save(Path.GetFullPath(root & "\QT\PWW\" & Path.GetFileNameWithoutExtension(root & picname) + i + ".png"), System.Drawing.Imaging.ImageFormat.Png)
+        cloned.Dispose()
         newbitmap.Dispose()
 
 
